@@ -1,0 +1,441 @@
+Option Strict Off
+Option Explicit On
+
+Imports System.ComponentModel
+Imports Microsoft.Office.Interop
+Partial Friend Class frmStrucControl
+    Inherits System.Windows.Forms.Form
+    Public WithEvents Combo5 As System.Windows.Forms.ComboBox
+    Public WithEvents Combo4 As System.Windows.Forms.ComboBox
+    Public WithEvents Combo3 As System.Windows.Forms.ComboBox
+    Public WithEvents Combo2 As System.Windows.Forms.ComboBox
+    Public WithEvents Combo1 As System.Windows.Forms.ComboBox
+    Public WithEvents Drain0RadioButton As System.Windows.Forms.RadioButton
+
+    Private Sub optionWatRtYes_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optionWatRtYes.CheckedChanged
+        ' sender is Object and Option Strict is Off, so Checked is resolved by late binding at run
+        ' time. This works only while the handler is attached to controls that have a Checked
+        ' property.
+        If eventSender.Checked Then
+            'check if Diversion Rights (*.ddr file) exist in Input Control File List (*.rcu)
+            If ddrfile = "" Then
+                ' Unchecking Yes here raises this handler again with Checked False, so the Else
+                ' branch also runs. TMPiwatsup goes back to 1, the groundwater buttons are
+                ' re-enabled and the daily processing switch is disabled, all before the warning
+                ' box appears.
+                optionWatRtYes.Checked = False
+                optionWatRtNo.Checked = True
+                MyMsgBoxPrompt = "Must add a Direct Diversion Rights (*.ddr) file to the Input File List before selecting this option."
+                MyMsgBoxStyle = MsgBoxStyle.OkOnly
+                MyMsgBoxTitle = "Warning"
+                MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+            Else
+                ' With rights on, water supply is forced to Yes and groundwater is forced to No
+                ' and locked. The groundwater choice cannot change until rights are turned off
+                ' again.
+                optionWatRtNo.Checked = False
+                TMPiwatsup = 2
+                optionWatSupYes.Checked = True
+                optionGWNo.Checked = True
+                optionGWNo.Enabled = False
+                optionGWYes.Enabled = False
+                cmdDailyProcessingSwitch.Enabled = True
+                Option1.Enabled = True
+                Option2.Enabled = True
+                Option3.Enabled = True
+            End If
+        Else
+            optionWatRtYes.Checked = False
+            ' Turning rights off restores TMPiwatsup to 1 and unlocks groundwater. Water supply
+            ' and Option1 to Option3 are left as they were.
+            TMPiwatsup = 1
+            optionGWNo.Enabled = True
+            optionGWYes.Enabled = True
+            cmdDailyProcessingSwitch.Enabled = False
+        End If
+    End Sub
+    ''' <summary>
+    ''' TabStrip item indices start at 1 while the fraTab panel array starts at 0, so tab n brings
+    ''' panel n-1 to the front. Panel order must follow tab order.
+    ''' </summary>
+    Public Sub TabStrip1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TabStrip1.ClickEvent
+
+        'Show the appropriate frame
+        fraTab((TabStrip1.SelectedItem.Index - 1)).BringToFront()
+
+        'UPGRADE_ISSUE: TabStrip event TabStrip1.Click has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="E9BEFC6D-9593-4F51-A04E-F5DDFB4D6A7E"'
+
+    End Sub
+    ''' <summary>
+    ''' Copies the check state onto all five combo boxes; the enabled state of the check box is
+    ''' handled in SubIrrCheckBox_EnabledChanged.
+    ''' </summary>
+    Private Sub SubIrrCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If SubIrrCheckBox.Checked Then
+            Combo1.Enabled = True
+            Combo2.Enabled = True
+            Combo3.Enabled = True
+            Combo4.Enabled = True
+            Combo5.Enabled = True
+        Else
+            Combo1.Enabled = False
+            Combo2.Enabled = False
+            Combo3.Enabled = False
+            Combo4.Enabled = False
+            Combo5.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The combo boxes stay enabled only while the check box is both enabled and checked. Disabling
+    ''' the check box disables them even when it stays checked.
+    ''' </summary>
+    Private Sub SubIrrCheckBox_EnabledChanged(ByVal sender As Object, ByVal e As EventArgs)
+        If SubIrrCheckBox.Enabled Then
+            If SubIrrCheckBox.Checked Then
+                Combo1.Enabled = True
+                Combo2.Enabled = True
+                Combo3.Enabled = True
+                Combo4.Enabled = True
+                Combo5.Enabled = True
+            Else
+                Combo1.Enabled = False
+                Combo2.Enabled = False
+                Combo3.Enabled = False
+                Combo4.Enabled = False
+                Combo5.Enabled = False
+            End If
+        Else
+            Combo1.Enabled = False
+            Combo2.Enabled = False
+            Combo3.Enabled = False
+            Combo4.Enabled = False
+            Combo5.Enabled = False
+        End If
+    End Sub
+
+    Private Sub FourWBCheck_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FourWBCheck.CheckedChanged
+        If FourWBCheck.Checked Then
+            FourWBCombo.Enabled = True
+        Else
+            FourWBCombo.Enabled = False
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' FourWBCombo follows the same rule and is enabled only while FourWBCheck is both enabled and
+    ''' checked.
+    ''' </summary>
+    Private Sub FourWBCheck_enabledChanged(ByVal sender As Object, ByVal e As EventArgs) Handles FourWBCheck.EnabledChanged
+        If FourWBCheck.Enabled Then
+            If FourWBCheck.Checked Then
+                FourWBCombo.Enabled = True
+            Else
+                FourWBCombo.Enabled = False
+            End If
+        Else
+            FourWBCombo.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Setting Cancel keeps focus in the box, but the text has already been replaced by the record
+    ''' start year, so the next attempt to leave passes. Bounds are inclusive. With records 1950 to
+    ''' 2010, both 1950 and 2010 are accepted, while 1949, 2011, a blank entry or 1975.5 reset the
+    ''' box to 1950.
+    ''' </summary>
+    Private Sub txtInpBegYr_Validating(ByVal eventSender As Object, ByVal eventArgs As CancelEventArgs) Handles txtInpBegYr.Validating
+        ' Starts from the incoming Cancel flag, so an earlier cancel is kept even when the entry
+        ' is valid.
+        Dim Cancel As Boolean = eventArgs.Cancel
+        Dim intInpBegYr As Integer
+        If Integer.TryParse(txtInpBegYr.Text, intInpBegYr) Then
+            Select Case intInpBegYr
+                Case Is < intRecBegYr
+                    Cancel = True
+                    MsgBox("Analysis period start year must be within the available record years. Value reset.")
+                    txtInpBegYr.Text = intRecBegYr.ToString
+                Case Is > intRecEndYr
+                    Cancel = True
+                    MsgBox("Analysis period start year must be within the available record years. Value reset.")
+                    txtInpBegYr.Text = intRecBegYr.ToString
+                Case Else
+            End Select
+        Else
+            Cancel = True
+            MsgBox("Invalid analysis period start year. Value reset.")
+            txtInpBegYr.Text = intRecBegYr.ToString
+        End If
+
+        eventArgs.Cancel = Cancel
+    End Sub
+
+    ''' <summary>
+    ''' Same rules as the start year, but every rejected entry resets to the record end year. With
+    ''' records 1950 to 2010, both 1949 and 2011 become 2010.
+    ''' </summary>
+    Private Sub txtInpEndYr_Validating(ByVal eventSender As Object, ByVal eventArgs As CancelEventArgs) Handles txtInpEndYr.Validating
+        Dim Cancel As Boolean = eventArgs.Cancel
+        Dim intInpEndYr As Integer
+        If Integer.TryParse(txtInpEndYr.Text, intInpEndYr) Then
+            Select Case intInpEndYr
+                Case Is < intRecBegYr
+                    Cancel = True
+                    MsgBox("Analysis period end year must be within the available record years. Value reset.")
+                    txtInpEndYr.Text = intRecEndYr.ToString
+                Case Is > intRecEndYr
+                    Cancel = True
+                    MsgBox("Analysis period end year must be within the available record years. Value reset.")
+                    txtInpEndYr.Text = intRecEndYr.ToString
+                Case Else
+            End Select
+        Else
+            Cancel = True
+            MsgBox("Invalid analysis period end year. Value reset.")
+            txtInpEndYr.Text = intRecEndYr.ToString
+        End If
+
+        eventArgs.Cancel = Cancel
+    End Sub
+
+    ''' <summary>
+    ''' The meaning of this box depends on the effective-precipitation option selected. Option3 is
+    ''' max daily precipitation, at least 0 (reset to 1). Option4 is a fraction from 0 to 1
+    ''' inclusive (reset to 1). Option5 is an SCS curve value above 0 and up to 100 (reset to 63).
+    ''' Any other option needs at least 0 (reset to 0). Unlike the year boxes, e.Cancel is never
+    ''' set; a bad entry is replaced and focus is sent back instead.
+    ''' </summary>
+    Private Sub EffPrecParam1TextBox_Validating(ByVal sender As Object,
+                    ByVal e As CancelEventArgs) Handles EffPrecParam1TextBox.Validating
+        If EffPrecOption3.Checked Then
+            'maximum daily precipitation
+            Dim fltTemp1 As Single
+            ' Single.TryParse and ToString both use the current culture, so the reset text is
+            ' parsed back the same way on the next validation.
+            If Single.TryParse(EffPrecParam1TextBox.Text, fltTemp1) Then
+                Select Case fltTemp1
+                    Case Is < 0
+                        MsgBox("Max daily precipitation must be a number >= 0. Value reset to 1 inch.")
+                        fltTemp1 = 1.0
+                        EffPrecParam1TextBox.Text = fltTemp1.ToString
+                        EffPrecParam1TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("Max daily precipitation must be a number >= 0. Value reset to 1 inch.")
+                fltTemp1 = 1.0
+                EffPrecParam1TextBox.Text = fltTemp1.ToString
+                EffPrecParam1TextBox.Focus()
+            End If
+        ElseIf EffPrecOption4.Checked Then
+            'daily precipitation fraction
+            Dim fltTemp2 As Single
+            If Single.TryParse(EffPrecParam1TextBox.Text, fltTemp2) Then
+                Select Case fltTemp2
+                    Case Is < 0.0
+                        MsgBox("Daily precipitation fraction must be a number between 0 and 1. Value reset to 1.")
+                        fltTemp2 = 1.0
+                        EffPrecParam1TextBox.Text = fltTemp2.ToString
+                        EffPrecParam1TextBox.Focus()
+                    Case Is > 1.0
+                        MsgBox("Daily precipitation fraction must be a number between 0 and 1. Value reset to 1.")
+                        fltTemp2 = 1.0
+                        EffPrecParam1TextBox.Text = fltTemp2.ToString
+                        EffPrecParam1TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("Daily precipitation fraction must be a number between 0 and 1. Value reset to 1.")
+                fltTemp2 = 1.0
+                EffPrecParam1TextBox.Text = fltTemp2.ToString
+                EffPrecParam1TextBox.Focus()
+            End If
+        ElseIf EffPrecOption5.Checked Then
+            'SCS curve
+            Dim fltTemp3 As Single
+            If Single.TryParse(EffPrecParam1TextBox.Text, fltTemp3) Then
+                Select Case fltTemp3
+                    ' Zero is rejected here, while 100 itself is accepted.
+                    Case Is <= 0
+                        MsgBox("SCS NEH curve parameter must be a number > 0. Value reset to 63.")
+                        fltTemp3 = 63.0
+                        EffPrecParam1TextBox.Text = fltTemp3.ToString
+                        EffPrecParam1TextBox.Focus()
+                    Case Is > 100
+                        MsgBox("SCS NEH curve parameter must be a number > 0 and <= 100. Value reset to 63.")
+                        fltTemp3 = 63.0
+                        EffPrecParam1TextBox.Text = fltTemp3.ToString
+                        EffPrecParam1TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("SCS NEH curve parameter must be a number > 0. Value reset to 63.")
+                fltTemp3 = 63.0
+                EffPrecParam1TextBox.Text = fltTemp3.ToString
+                EffPrecParam1TextBox.Focus()
+            End If
+        Else
+            'handles case where applied precipitation depth fraction box is 
+            'hidden behind option 1 box when Precip Eff = option 1 
+            Dim fltTemp5 As Single
+            If Single.TryParse(EffPrecParam1TextBox.Text, fltTemp5) Then
+                Select Case fltTemp5
+                    Case Is < 0
+                        MsgBox("Value must be a number >= 0. Value reset to 0.")
+                        fltTemp5 = 0.0
+                        EffPrecParam1TextBox.Text = fltTemp5.ToString
+                        EffPrecParam1TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("Value must be a number >= 0. Value reset to 0.")
+                fltTemp5 = 0.0
+                EffPrecParam1TextBox.Text = fltTemp5.ToString
+                EffPrecParam1TextBox.Focus()
+            End If
+
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Under Option5 the value must be above 0 and at most 100, and it resets to 80. Under any
+    ''' other option only negatives and non-numbers are rejected, and they reset to 0.
+    ''' </summary>
+    Private Sub EffPrecparam2TextBox_Validating(ByVal sender As Object,
+                ByVal e As CancelEventArgs) Handles EffPrecParam2TextBox.Validating
+        If EffPrecOption5.Checked Then
+            'SCS curve
+            Dim fltTemp4 As Single
+            If Single.TryParse(EffPrecParam2TextBox.Text, fltTemp4) Then
+                Select Case fltTemp4
+                    Case Is <= 0
+                        MsgBox("SCS NEH curve parameter must be a number > 0. Value reset to 80.")
+                        fltTemp4 = 80.0
+                        EffPrecParam2TextBox.Text = fltTemp4.ToString
+                        EffPrecParam2TextBox.Focus()
+                    Case Is > 100
+                        MsgBox("SCS NEH curve parameter must be a number > 0 and <= 100. Value reset to 80.")
+                        fltTemp4 = 80.0
+                        EffPrecParam2TextBox.Text = fltTemp4.ToString
+                        EffPrecParam2TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("SCS NEH curve parameter must be a number > 0. Value reset to 80.")
+                fltTemp4 = 80.0
+                EffPrecParam2TextBox.Text = fltTemp4.ToString
+                EffPrecParam2TextBox.Focus()
+            End If
+        Else
+            Dim fltTemp As Single
+            If Single.TryParse(EffPrecParam2TextBox.Text, fltTemp) Then
+                Select Case fltTemp
+                    Case Is < 0
+                        MsgBox("Curve parameter must be a number >= 0. Value reset to 0.")
+                        fltTemp = 0.0
+                        EffPrecParam2TextBox.Text = fltTemp.ToString
+                        EffPrecParam2TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("Curve parameter must be a number >= 0. Value reset to 0.")
+                fltTemp = 0.0
+                EffPrecParam2TextBox.Text = fltTemp.ToString
+                EffPrecParam2TextBox.Focus()
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Same rules as the second parameter box, except that the SCS reset value is 91.
+    ''' </summary>
+    Private Sub EffPrecparam3TextBox_Validating(ByVal sender As Object,
+                                    ByVal e As CancelEventArgs) Handles EffPrecParam3TextBox.Validating
+        If EffPrecOption5.Checked Then
+            'SCS curve
+            Dim fltTemp4 As Single
+            If Single.TryParse(EffPrecParam3TextBox.Text, fltTemp4) Then
+                Select Case fltTemp4
+                    Case Is <= 0
+                        MsgBox("SCS NEH curve parameter must be a number > 0. Value reset to 91.")
+                        fltTemp4 = 91.0
+                        EffPrecParam3TextBox.Text = fltTemp4.ToString
+                        EffPrecParam3TextBox.Focus()
+                    Case Is > 100
+                        MsgBox("SCS NEH curve parameter must be a number > 0 and <= 100. Value reset to 91.")
+                        fltTemp4 = 91.0
+                        EffPrecParam3TextBox.Text = fltTemp4.ToString
+                        EffPrecParam3TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("SCS NEH curve parameter must be a number > 0. Value reset to 91.")
+                fltTemp4 = 91.0
+                EffPrecParam3TextBox.Text = fltTemp4.ToString
+                EffPrecParam3TextBox.Focus()
+            End If
+        Else
+            Dim fltTemp As Single
+            If Single.TryParse(EffPrecParam3TextBox.Text, fltTemp) Then
+                Select Case fltTemp
+                    Case Is < 0
+                        MsgBox("Value must be a number >= 0. Value reset to 0.")
+                        fltTemp = 0.0
+                        EffPrecParam3TextBox.Text = fltTemp.ToString
+                        EffPrecParam3TextBox.Focus()
+                    Case Else
+                End Select
+            Else
+                MsgBox("Value must be a number >= 0. Value reset to 0.")
+                fltTemp = 0.0
+                EffPrecParam3TextBox.Text = fltTemp.ToString
+                EffPrecParam3TextBox.Focus()
+            End If
+        End If
+    End Sub
+    Private Sub Drain0RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If sender.Checked Then
+
+        End If
+    End Sub
+    ''' <summary>
+    ''' When no .dra file is listed, IDRAIN=0 is selected instead. This depends on Drain0RadioButton
+    ''' sharing a container with this button, so that checking it clears this one.
+    ''' </summary>
+    Private Sub Drain1RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If sender.Checked Then
+            'check file button to see if file exists in listbox for option 1
+            If drafile = "" Then
+                'not in listbox
+                Drain0RadioButton.Checked = True
+                MyMsgBoxPrompt = "Must add a Drain/Tailwater (*.dra) file to the Input File List (*.rcu) before setting IDRAIN=1."
+                MyMsgBoxStyle = MsgBoxStyle.OkOnly
+                MyMsgBoxTitle = "Warning"
+                MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+            Else
+            End If
+        Else
+        End If
+    End Sub
+    ''' <summary>
+    ''' Same check as IDRAIN=1, since both drainage options need a .dra file in the input list.
+    ''' </summary>
+    Private Sub Drain2RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If sender.Checked Then
+            'check file button to see if file exists in listbox
+            If drafile = "" Then
+                'not in listbox
+                Drain0RadioButton.Checked = True
+                MyMsgBoxPrompt =
+                    "Must add a Drain/Tailwater (*.dra) file to the Input File List (*.rcu) before setting IDRAIN=2."
+                MyMsgBoxStyle = MsgBoxStyle.OkOnly
+                MyMsgBoxTitle = "Warning"
+                MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+            Else
+            End If
+        Else
+        End If
+    End Sub
+
+End Class
