@@ -397,7 +397,7 @@ L0:
             ' The point count comes from the first five letters of the name, lowercased: "Alfalfa"
             ' gives "alfal" and 33 points, "Grass" gives 11, anything else 22. This must stay the
             ' same as the rule in Load, or the grid and the saved curve differ in length.
-            compString = LCase(Left(Trim(cropdata(j)), 5))
+            compString = LCase(Microsoft.VisualBasic.Left(Trim(cropdata(j)), 5))
             Select Case compString
                 Case "alfal" : NumCropCoeff = 33
                 Case "grass" : NumCropCoeff = 11
@@ -714,7 +714,7 @@ L0:
                 DataGridView1.Columns("timestep").HeaderText = "Percent"
                 Dim compString As String
                 ' Same five-letter rule as SaveKPMfile.
-                compString = LCase(Left(Trim(cropname), 5))
+                compString = LCase(Microsoft.VisualBasic.Left(Trim(cropname), 5))
                 Select Case compString
                     Case "alfal" : NumCropCoeff = 33
                     Case "grass" : NumCropCoeff = 11

@@ -470,7 +470,7 @@ Partial Friend Class frmWBSum_New
         Else
             ' The last four characters of scenfull are replaced. For example, "scen.abc" becomes
             ' "scen.BD1", so scenfull must end in a dot and a three-character extension.
-            strPath = Left(scenfull, Len(scenfull) - 4) & ".BD1"
+            strPath = Microsoft.VisualBasic.Left(scenfull, Len(scenfull) - 4) & ".BD1"
             ' Performs a check existence function
             If My.Computer.FileSystem.FileExists(strPath) Then
                 ' Place the path name in the text box for the user.

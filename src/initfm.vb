@@ -150,14 +150,14 @@ Friend Class initfm
         installation_drive_letter = Mid(Application.ExecutablePath, 2, 1)
         ' The second character is ":" only for a drive-letter path. For
         ' "D:\CDSS\StateCU\bin\statecui.exe" the drive is "D:", and the wizard folder becomes
-        ' "D:\CDSS\Data\StateCUWizard\". Any other path, such as a UNC share, ends the program
-        ' here.
-        If installation_drive_letter <> ":" Then
+        ' "D:\CDSS\Data\StateCUWizard\". A rooted POSIX path is a local installation whose drive
+        ' is empty. Any other path, such as a UNC share, ends the program here.
+        If installation_drive_letter <> ":" And Mid(Application.ExecutablePath, 1, 1) <> "/" Then
             MsgBox("StateCU must be run from a local installation (on a local drive).")
             End
         Else
             'Initialize the default installation drive letter in the Dimensions public module
-            Dimensions.installation_drive_letter = Mid(Application.ExecutablePath, 1, 2)
+            Dimensions.installation_drive_letter = If(installation_drive_letter = ":", Mid(Application.ExecutablePath, 1, 2), "")
             'Assign the StateCUWizard default scenario folder location
             WizardDefaultScenarioFolder = Dimensions.installation_drive_letter & "\CDSS\Data\StateCUWizard\"
 

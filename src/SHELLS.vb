@@ -1,0 +1,20 @@
+' SHELL: to be written (lead's compile placeholders).
+Partial Friend Class frmStrucControl
+    Sub SaveCCUfile()
+    End Sub
+End Class
+Partial Module PublicFunctions
+    Function dbf_load_into_dataset(ByVal dbfFile As String, ByRef ds As DataSet) As Boolean
+    End Function
+    Sub CreateKBCFileFromTargetDataset(ByVal myFileName As String)
+    End Sub
+    Sub CreateMonthlySingleStructureFileFromDataTable(ByVal myFileName As String, ByVal headerLines() As String, ByVal commentRecords() As String, ByVal headerRecord As String, ByVal rows() As DataRow)
+    End Sub
+    Function CheckForBasinStructure(ByVal id As String, ByVal name As String) As Boolean
+    End Function
+    Function CheckForSubBasinStructure(ByVal id As String, ByVal name As String) As Boolean
+    End Function
+End Module
+Friend Module UpgradeSupport
+    Friend ExcelGlobal_definst As Object
+End Module
