@@ -29,7 +29,7 @@ Module Module2
         flgFN = 0
         intStart = 0
         For i = 1 To Len(CheckFN)
-            If Mid(CheckFN, i, 1) = ":" Or Mid(CheckFN, i, 1) = "\" Then intStart = i
+            If Mid(CheckFN, i, 1) = ":" Or Mid(CheckFN, i, 1) = "\" Or Mid(CheckFN, i, 1) = "/" Then intStart = i
         Next i
         intStart = intStart + 1
         For i = 1 To irf
@@ -43,7 +43,7 @@ Module Module2
     ''' empty, since Mid with a start of 0 raises an error.
     ''' </summary>
     Public Function addpath(ByRef filenam3 As String) As Boolean
-        If Mid(filenam3, 2, 1) = ":" Then
+        If Mid(filenam3, 2, 1) = ":" Or Mid(filenam3, 1, 1) = "/" Then
             filenam3 = filenam3
         Else
             If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -58,7 +58,7 @@ Module Module2
     ''' Same rule as addpath, but against gispath.
     ''' </summary>
     Public Function addgispath(ByRef filenam3 As String) As Boolean
-        If Mid(filenam3, 2, 1) = ":" Then
+        If Mid(filenam3, 2, 1) = ":" Or Mid(filenam3, 1, 1) = "/" Then
             filenam3 = filenam3
         Else
             If Mid(gispath, Len(gispath), 1) = "\" Then
@@ -96,7 +96,7 @@ Module Module2
                 ' Both paths are lowercased by the "<" format so the comparison ignores case.
                 ' NewFileName is ByRef, so the caller's name is lowercased too.
                 NewFileName = VB6.Format(NewFileName, "<")
-                If Mid(ExistingFile, 2, 1) = ":" Then
+                If Mid(ExistingFile, 2, 1) = ":" Or Mid(ExistingFile, 1, 1) = "/" Then
                     tfile = ExistingFile
                 Else
                     If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -148,7 +148,7 @@ Module Module2
         PrintLine(1, "# ----------------------------------------------------------------------")
         FileClose(2)
         If isame = 0 Then
-            If Mid(ExistingFile, 2, 1) = ":" Then
+            If Mid(ExistingFile, 2, 1) = ":" Or Mid(ExistingFile, 1, 1) = "/" Then
                 FileOpen(2, ExistingFile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -177,7 +177,7 @@ ErrorHandler:
     Public Sub Save(ByRef ExistingFile As String)
         Dim strLine As String = ""
         On Error GoTo ErrorHandler
-        If Mid(ExistingFile, 2, 1) = ":" Then
+        If Mid(ExistingFile, 2, 1) = ":" Or Mid(ExistingFile, 1, 1) = "/" Then
             tfile = ExistingFile
         Else
             If Mid(datapath, Len(datapath), 1) = "\" Then
@@ -535,7 +535,7 @@ ErrorHandler:
 
         Dim intnumtype As Short
         Dim astring As String = ""
-        If (Mid(kbcfile, 2, 1) = ":") Then
+        If (Mid(kbcfile, 2, 1) = ":" Or Mid(kbcfile, 1, 1) = "/") Then
             FileOpen(1, kbcfile, OpenMode.Input)
         Else
             If (Mid(datapath, Len(datapath), 1) = "\") Then
@@ -646,7 +646,7 @@ ErrorHandler:
         '
         Dim strCrop As String = ""
 
-        If (Mid(kpmfile, 2, 1) = ":") Then
+        If (Mid(kpmfile, 2, 1) = ":" Or Mid(kpmfile, 1, 1) = "/") Then
             FileOpen(1, kpmfile, OpenMode.Input)
         Else
             If (Mid(datapath, Len(datapath), 1) = "\") Then

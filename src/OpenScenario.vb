@@ -65,10 +65,10 @@ Partial Module OpenScenario
         ' Get base scenario name
         intFileSeparator = 0
         intTotCharFilename = 0
-        ' Find the last ":" or "\" so that datapath keeps its trailing separator. Example:
+        ' Find the last ":", "\" or "/" so that datapath keeps its trailing separator. Example:
         ' "C:\data\basin.rcu" gives 8 and datapath "C:\data\".
         For i = 1 To Len(filename)
-            If Mid(filename, i, 1) = ":" Or Mid(filename, i, 1) = "\" Then
+            If Mid(filename, i, 1) = ":" Or Mid(filename, i, 1) = "\" Or Mid(filename, i, 1) = "/" Then
                 intFileSeparator = i
             End If
         Next
@@ -257,7 +257,7 @@ Partial Module OpenScenario
         ' A second character of ":" marks a drive-qualified path, used as given. Any other name is
         ' joined to datapath, adding "\" only if datapath does not already end with one. Example:
         ' datapath "C:\data\" and "basin.ccu" give "C:\data\basin.ccu".
-        If Mid(Dimensions.ccufile, 2, 1) = ":" Then
+        If Mid(Dimensions.ccufile, 2, 1) = ":" Or Mid(Dimensions.ccufile, 1, 1) = "/" Then
             FileOpen(4, Dimensions.ccufile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -753,7 +753,7 @@ ContinueWhileRecsCCU:
         Dimensions.openf = Dimensions.clifile
         ' open climate station file and read in the information for each station
         scenfull = scenfull + "|" + Dimensions.openf
-        If Mid(Dimensions.clifile, 2, 1) = ":" Then
+        If Mid(Dimensions.clifile, 2, 1) = ":" Or Mid(Dimensions.clifile, 1, 1) = "/" Then
             FileOpen(4, Dimensions.clifile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -807,7 +807,7 @@ ContinueWhileRecsCLI:
         ' open and read station-structure weighting file
         Dimensions.openf = Dimensions.strFile
         scenfull = scenfull + "|" + Dimensions.openf
-        If Mid(Dimensions.strFile, 2, 1) = ":" Then
+        If Mid(Dimensions.strFile, 2, 1) = ":" Or Mid(Dimensions.strFile, 1, 1) = "/" Then
             FileOpen(5, Dimensions.strFile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -897,7 +897,7 @@ ContinueWhileRecsSTR:
             ' Same path rule as the data files, but relative names are joined to gispath, and
             ' strucgis is a base name to which ".dbf" is added. Example: "C:\gis\structures" gives
             ' "C:\gis\structures.dbf".
-            If (Mid(Dimensions.strucgis, 2, 1) = ":") Then
+            If (Mid(Dimensions.strucgis, 2, 1) = ":" Or Mid(Dimensions.strucgis, 1, 1) = "/") Then
                 dbfpath = Dimensions.strucgis & ".dbf"
             Else
                 If Mid(Dimensions.gispath, Len(Dimensions.gispath), 1) = "\" Then
@@ -1108,7 +1108,7 @@ ContinueWhileRecsSTR:
         Dimensions.openf = Dimensions.tmpfile
         scenfull = scenfull + "|" + Dimensions.openf
         'open TMP file and load into memory (does not load extension periods in years 2001-2003)
-        If Mid(Dimensions.tmpfile, 2, 1) = ":" Then
+        If Mid(Dimensions.tmpfile, 2, 1) = ":" Or Mid(Dimensions.tmpfile, 1, 1) = "/" Then
             FileOpen(1, Dimensions.tmpfile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -1205,7 +1205,7 @@ ContinueWhileTMP:
         End If
         Dimensions.openf = Dimensions.pptfile
         scenfull = scenfull + "|" + Dimensions.openf
-        If Mid(Dimensions.pptfile, 2, 1) = ":" Then
+        If Mid(Dimensions.pptfile, 2, 1) = ":" Or Mid(Dimensions.pptfile, 1, 1) = "/" Then
             FileOpen(1, Dimensions.pptfile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -1291,7 +1291,7 @@ ContinueWhilePPT:
         ' open freeze file
         Dimensions.openf = Dimensions.fdfile
         scenfull = scenfull + "|" + Dimensions.openf
-        If Mid(Dimensions.fdfile, 2, 1) = ":" Then
+        If Mid(Dimensions.fdfile, 2, 1) = ":" Or Mid(Dimensions.fdfile, 1, 1) = "/" Then
             FileOpen(1, Dimensions.fdfile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -1400,7 +1400,7 @@ ContinueWhileFRZ:
             ' sorting on, ListItems(irowLV1) could point at a different row.
             initfm.ListView1.Sorted = False
 
-            If (Mid(Dimensions.climgis, 2, 1) = ":") Then
+            If (Mid(Dimensions.climgis, 2, 1) = ":" Or Mid(Dimensions.climgis, 1, 1) = "/") Then
                 dbfpath = Dimensions.climgis & ".dbf"
             Else
                 If Mid(Dimensions.gispath, Len(Dimensions.gispath), 1) = "\" Then
@@ -1574,7 +1574,7 @@ ContinueWhileFRZ:
         ' open cds file
         Dimensions.openf = Dimensions.cdsfile
         scenfull = scenfull + "|" + Dimensions.openf
-        If Mid(Dimensions.cdsfile, 2, 1) = ":" Then
+        If Mid(Dimensions.cdsfile, 2, 1) = ":" Or Mid(Dimensions.cdsfile, 1, 1) = "/" Then
             FileOpen(1, Dimensions.cdsfile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -1729,7 +1729,7 @@ ContinueWhileFRZ:
         If Not Dimensions.tmxfile = "" Then
             Dimensions.openf = Dimensions.tmxfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.tmxfile, 2, 1) = ":" Then
+            If Mid(Dimensions.tmxfile, 2, 1) = ":" Or Mid(Dimensions.tmxfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.tmxfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -1875,7 +1875,7 @@ ContinueWhileFRZ:
         If Not Dimensions.tmnfile = "" Then
             Dimensions.openf = Dimensions.tmnfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.tmnfile, 2, 1) = ":" Then
+            If Mid(Dimensions.tmnfile, 2, 1) = ":" Or Mid(Dimensions.tmnfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.tmnfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2001,7 +2001,7 @@ ContinueWhileFRZ:
         If Not Dimensions.pdyfile = "" Then
             Dimensions.openf = Dimensions.pdyfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.pdyfile, 2, 1) = ":" Then
+            If Mid(Dimensions.pdyfile, 2, 1) = ":" Or Mid(Dimensions.pdyfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.pdyfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2126,7 +2126,7 @@ ContinueWhileFRZ:
         If Not Dimensions.wndfile = "" Then
             Dimensions.openf = Dimensions.wndfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.wndfile, 2, 1) = ":" Then
+            If Mid(Dimensions.wndfile, 2, 1) = ":" Or Mid(Dimensions.wndfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.wndfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2252,7 +2252,7 @@ ContinueWhileFRZ:
         If Not Dimensions.solfile = "" Then
             Dimensions.openf = Dimensions.solfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.solfile, 2, 1) = ":" Then
+            If Mid(Dimensions.solfile, 2, 1) = ":" Or Mid(Dimensions.solfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.solfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2381,7 +2381,7 @@ ContinueWhileFRZ:
         If Not Dimensions.vapfile = "" Then
             Dimensions.openf = Dimensions.vapfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.vapfile, 2, 1) = ":" Then
+            If Mid(Dimensions.vapfile, 2, 1) = ":" Or Mid(Dimensions.vapfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.vapfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2518,7 +2518,7 @@ ContinueWhileFRZ:
             End If
             Dimensions.openf = Dimensions.pvhfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.pvhfile, 2, 1) = ":" Then
+            If Mid(Dimensions.pvhfile, 2, 1) = ":" Or Mid(Dimensions.pvhfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.pvhfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2624,7 +2624,7 @@ ContinueWhileFRZ:
         If Dimensions.iwatsup > 0 Then
             Dimensions.openf = Dimensions.ipyfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.ipyfile, 2, 1) = ":" Then
+            If Mid(Dimensions.ipyfile, 2, 1) = ":" Or Mid(Dimensions.ipyfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.ipyfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2714,7 +2714,7 @@ ContinueWhileFRZ:
 
             Dimensions.openf = Dimensions.ddhfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.ddhfile, 2, 1) = ":" Then
+            If Mid(Dimensions.ddhfile, 2, 1) = ":" Or Mid(Dimensions.ddhfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.ddhfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -2955,7 +2955,7 @@ ContinueWhileFRZ:
         If Not Dimensions.dddfile = "" Then
             Dimensions.openf = Dimensions.dddfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.dddfile, 2, 1) = ":" Then
+            If Mid(Dimensions.dddfile, 2, 1) = ":" Or Mid(Dimensions.dddfile, 1, 1) = "/" Then
                 FileOpen(2, Dimensions.dddfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -3060,7 +3060,7 @@ ContinueWhileFRZ:
 
         Dimensions.openf = Dimensions.ddrfile
         scenfull = scenfull + "|" + Dimensions.openf
-        If Mid(Dimensions.ddrfile, 2, 1) = ":" Then
+        If Mid(Dimensions.ddrfile, 2, 1) = ":" Or Mid(Dimensions.ddrfile, 1, 1) = "/" Then
             FileOpen(1, Dimensions.ddrfile, OpenMode.Input)
         Else
             If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -3125,7 +3125,7 @@ SkipDDR:
         If Not Dimensions.admfile = "" Then
             Dimensions.openf = Dimensions.admfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.admfile, 2, 1) = ":" Then
+            If Mid(Dimensions.admfile, 2, 1) = ":" Or Mid(Dimensions.admfile, 1, 1) = "/" Then
                 FileOpen(1, Dimensions.admfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then
@@ -3204,7 +3204,7 @@ SkipDDR:
         If Not Dimensions.addfile = "" Then
             Dimensions.openf = Dimensions.addfile
             scenfull = scenfull + "|" + Dimensions.openf
-            If Mid(Dimensions.addfile, 2, 1) = ":" Then
+            If Mid(Dimensions.addfile, 2, 1) = ":" Or Mid(Dimensions.addfile, 1, 1) = "/" Then
                 FileOpen(1, Dimensions.addfile, OpenMode.Input)
             Else
                 If Mid(Dimensions.datapath, Len(Dimensions.datapath), 1) = "\" Then

@@ -173,17 +173,17 @@ Partial Module PublicFunctions
             End If
             ' Determine the GIS path directly instead of calling the obsolete CheckGISPath DLL function.
             Dim tempstr As String
-            ' A second character of ":" or "\" marks an absolute path, as in "C:\maps\a.gis" or
+            ' A second character of ":" or "\", or a first "/", marks an absolute path, as in "C:\maps\a.gis" or
             ' "\\host\maps\a.gis". Anything else, including a one-character name, is treated as
             ' relative to datapath.
             tempstr = Mid(gisfile, 2, 1)
-            If tempstr <> ":" And tempstr <> "\" Then GoTo Handle2ndCase
+            If tempstr <> ":" And tempstr <> "\" And Mid(gisfile, 1, 1) <> "/" Then GoTo Handle2ndCase
             Dim MyGisPathPos As Short = 0
             ' The path ends at the last ":" or "\". For "C:\maps\a.gis", the position is 8 and
             ' gispath becomes "C:\maps\". Because the second character is a separator here, the
             ' position is at least 2.
             For MyIndex As Short = 1 To Len(gisfile)
-                If Mid(gisfile, MyIndex, 1) = ":" Or Mid(gisfile, MyIndex, 1) = "\" Then
+                If Mid(gisfile, MyIndex, 1) = ":" Or Mid(gisfile, MyIndex, 1) = "\" Or Mid(gisfile, MyIndex, 1) = "/" Then
                     MyGisPathPos = MyIndex
                 End If
             Next

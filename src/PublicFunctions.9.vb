@@ -103,9 +103,9 @@ Partial Module PublicFunctions
 
     Public Sub CompleteStateCUFileName(ByRef myFileName As String)
 
-        ' Only a drive letter ("C:...") or a leading backslash counts as a path; a relative name
+        ' Only a drive letter ("C:..."), a leading backslash or a leading "/" counts as a path; a relative name
         ' such as "sub\file.cds" still gets datapath put in front.
-        If Mid(myFileName, 2, 1) = ":" Or Mid(myFileName, 1, 1) = "\" Then
+        If Mid(myFileName, 2, 1) = ":" Or Mid(myFileName, 1, 1) = "\" Or Mid(myFileName, 1, 1) = "/" Then
             'there is a path in the file name - don't put datapath information in front of the name or user defined path - nothing to do
             Exit Sub
         End If

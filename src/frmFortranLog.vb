@@ -12,7 +12,7 @@ Friend Class frmFortranLog
     If ilogsw = 1 Then initfm.Label6.Text = "Unsuccessful Simulation"
 
     'open the fortran.log file
-    If Mid(logfile, 2, 1) = ":" Then
+    If Mid(logfile, 2, 1) = ":" Or Mid(logfile, 1, 1) = "/" Then
       ' A second character of ":" means a drive path, opened as is; other names join datapath,
       ' adding "\" only if missing.
       FileOpen(2, logfile, OpenMode.Input)

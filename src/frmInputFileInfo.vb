@@ -14,7 +14,7 @@ Friend Class frmInputFileInfo
     ' An empty name stays blank instead of showing datapath alone.
     If InpFile1 = "" Then
       Label2.Text = InpFile1
-    ElseIf Mid(InpFile1, 2, 1) = ":" Or Mid(InpFile1, 2, 1) = "\" Then
+    ElseIf Mid(InpFile1, 2, 1) = ":" Or Mid(InpFile1, 2, 1) = "\" Or Mid(InpFile1, 1, 1) = "/" Then
       Label2.Text = InpFile1
     ElseIf Mid(datapath, Len(datapath), 1) = "\" Then
       Label2.Text = datapath & InpFile1

@@ -235,7 +235,7 @@ Friend Class initfm
             ' A log name with ":" as its second character is taken as absolute. Otherwise it is
             ' joined to datapath, adding "\" only if needed. For example, "C:\data" and "run.log"
             ' give "C:\data\run.log".
-            If Mid(logfile, 2, 1) = ":" Then
+            If Mid(logfile, 2, 1) = ":" Or Mid(logfile, 1, 1) = "/" Then
                 FileOpen(2, logfile, OpenMode.Input)
             Else
                 If Mid(datapath, Len(datapath), 1) = "\" Then

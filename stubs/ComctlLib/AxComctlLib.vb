@@ -11,9 +11,9 @@ Imports System.Windows.Forms
 Namespace AxComctlLib
 
     ''' <summary>
-    ''' A list of rows and columns. ListItems and ColumnHeaders count from 1; with Sorted set the rows
-    ''' are kept in order of the text in column SortKey (0 is the first column), also as rows are
-    ''' added.
+    ''' A list of rows and columns. ListItems and ColumnHeaders count from 1. Setting Sorted to True
+    ''' (or SortKey while it is True) puts the rows in order of the text in column SortKey (0 is the
+    ''' first column); rows added later go at the end, so ListItems(n) stays the n-th row added.
     ''' </summary>
     Public Class AxListView
         Inherits System.Windows.Forms.ListView
@@ -83,7 +83,6 @@ Namespace AxComctlLib
             If mSorted Then
                 ListViewItemSorter = New ColumnTextComparer(mSortKey)
                 Sort()
-            Else
                 ListViewItemSorter = Nothing
             End If
         End Sub

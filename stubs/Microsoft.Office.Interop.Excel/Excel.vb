@@ -21,7 +21,6 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Enum XlAxisGroup
         xlPrimary = 1
-        xlSecondary = 2
     End Enum
 
     <System.Runtime.InteropServices.ProgId("Excel.Application")>

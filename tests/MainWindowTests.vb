@@ -1,0 +1,19 @@
+Imports Xunit
+
+Public Class MainWindowTests
+
+    <Fact>
+    Public Sub MainWindowLoadsWithTablesAndNoScenarioMenus()
+        Dim main As statecui.initfm = MainWindow()
+        If main.CloseStateCUScenarioToolStripMenuItem.Enabled Then statecui.PublicFunctions.initfm_scenario_close()
+
+        Assert.True(statecui.PublicFunctions.StateCUSourceDataSet.Tables.Contains("scenario_files"))
+        Assert.True(statecui.PublicFunctions.StateCUTargetDataSet.Tables.Contains("structures"))
+        Assert.True(statecui.PublicFunctions.StateCUDataSet.Tables("output_parameter_tokens").Rows.Count > 0)
+        Assert.False(main.mnuData.Enabled)
+        Assert.False(main.mnuRun.Enabled)
+        Assert.True(main.mnuFileOpen.Enabled)
+        Assert.False(main.CloseStateCUScenarioToolStripMenuItem.Enabled)
+    End Sub
+
+End Class
