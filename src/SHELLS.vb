@@ -15,6 +15,3 @@ Partial Module PublicFunctions
     Function CheckForSubBasinStructure(ByVal id As String, ByVal name As String) As Boolean
     End Function
 End Module
-Friend Module UpgradeSupport
-    Friend ExcelGlobal_definst As Object
-End Module
