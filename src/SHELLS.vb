@@ -4,8 +4,6 @@ Partial Friend Class frmStrucControl
     End Sub
 End Class
 Partial Module PublicFunctions
-    Function dbf_load_into_dataset(ByVal dbfFile As String, ByRef ds As DataSet) As Boolean
-    End Function
     Sub CreateKBCFileFromTargetDataset(ByVal myFileName As String)
     End Sub
     Sub CreateMonthlySingleStructureFileFromDataTable(ByVal myFileName As String, ByVal headerLines() As String, ByVal commentRecords() As String, ByVal headerRecord As String, ByVal rows() As DataRow)

@@ -1,5 +1,13 @@
-' SHELL: to be written (lead's compile placeholder).
+Option Strict Off
+Option Explicit On
+''' <summary>
+''' Explains the symbols of the main window's station and structure lists. A caller may set the
+''' seven labels to its own texts before it shows the form.
+''' </summary>
 Friend Class frmAboutMap
-    Inherits System.Windows.Forms.Form
-    Public WithEvents Label1, Label2, Label3, Label4, Label5, Label6, Label7 As New System.Windows.Forms.Label
+	Inherits System.Windows.Forms.Form
+
+	Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
+		Me.Close()
+	End Sub
 End Class

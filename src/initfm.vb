@@ -342,6 +342,9 @@ Friend Class initfm
                 Command1.Visible = False
             Else
                 mnuAboutMap.Visible = True
+                ' The lists take the place of the start-up picture.
+                Image1.Visible = False
+                Panel3.Visible = True
                 ListView1.Enabled = True
                 Command1.Visible = True
                 Command1.Enabled = True
