@@ -16,4 +16,16 @@ Public Class MainWindowTests
         Assert.False(main.CloseStateCUScenarioToolStripMenuItem.Enabled)
     End Sub
 
+    <Fact>
+    Public Sub ExitAsksFirstAndNoKeepsTheWindowOpen()
+        Dim main As statecui.initfm = MainWindow()
+        Using watcher As New ModalWatcher
+            watcher.Answers.Enqueue(DialogResult.No)
+            main.exitm.PerformClick()
+            Assert.Equal("Are you sure you want to exit StateCUI?", Assert.Single(watcher.Messages))
+        End Using
+        Assert.True(main.Visible)
+        Assert.False(main.IsDisposed)
+    End Sub
+
 End Class
