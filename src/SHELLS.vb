@@ -8,8 +8,4 @@ Partial Module PublicFunctions
     End Sub
     Sub CreateMonthlySingleStructureFileFromDataTable(ByVal myFileName As String, ByVal headerLines() As String, ByVal commentRecords() As String, ByVal headerRecord As String, ByVal rows() As DataRow)
     End Sub
-    Function CheckForBasinStructure(ByVal id As String, ByVal name As String) As Boolean
-    End Function
-    Function CheckForSubBasinStructure(ByVal id As String, ByVal name As String) As Boolean
-    End Function
 End Module

@@ -89,7 +89,7 @@ L2:
 
     End Sub
 
-    Private Sub GraphButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GraphButton.Click
+    Friend Sub GraphButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles GraphButton.Click
 
         ' use this sub to send the data in the flex grid to an excel chart on a new sheet
         Dim TSIdentifierText As String

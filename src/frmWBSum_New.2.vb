@@ -52,7 +52,7 @@ Partial Friend Class frmWBSum_New
             ' Shaded columns hold fixed values. The white columns 2 and 4 hold the double-click
             ' placeholder that the user replaces.
             .Col = 1
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
 
             .Col = 2
@@ -60,7 +60,7 @@ Partial Friend Class frmWBSum_New
             .CellForeColor = System.Drawing.Color.Black
 
             .Col = 3
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
 
             .Col = 4
@@ -68,15 +68,15 @@ Partial Friend Class frmWBSum_New
             .CellForeColor = System.Drawing.Color.Black
 
             .Col = 5
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
 
             .Col = 6
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
 
             .Col = 7
-            .CellBackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            .CellBackColor = System.Drawing.SystemColors.InactiveBorder
             .CellForeColor = System.Drawing.Color.Black
 
             .set_TextMatrix(NumDataViewRecords, 0, NumDataViewRecords)

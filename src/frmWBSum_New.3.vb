@@ -220,10 +220,11 @@ Partial Friend Class frmWBSum_New
 						StructureListComboBox.Left = CInt(VB6.TwipsToPixelsX((.CellLeft + VB6.PixelsToTwipsX(DataViewOptionsFlexGrid.Left))))
 						' Select the cell's current value in the drop down list.
 						If .TextMatrix(.Row, .Col) = strDefault Then
-							' A cell still holding the placeholder selects the first list item.
+							' A cell still holding the placeholder selects no item, so that any pick,
+							' the first item too, changes the selection and reaches the cell.
 							' Otherwise the loop selects the matching item; if several match, the
 							' last one wins.
-							StructureListComboBox.SelectedIndex = (0)
+							StructureListComboBox.SelectedIndex = (-1)
 						Else
 							For I = 0 To StructureListComboBox.Items.Count - 1
 								If .TextMatrix(.Row, .Col) = GetItemString(StructureListComboBox, I) Then
@@ -247,7 +248,7 @@ Partial Friend Class frmWBSum_New
 						FieldListComboBox.Top = CInt(VB6.TwipsToPixelsY((.CellTop + VB6.PixelsToTwipsY(DataViewOptionsFlexGrid.Top))))
 						FieldListComboBox.Left = CInt(VB6.TwipsToPixelsX((.CellLeft + VB6.PixelsToTwipsX(DataViewOptionsFlexGrid.Left))))
 						If .TextMatrix(.Row, .Col) = strDefault Then
-							FieldListComboBox.SelectedIndex = (0)
+							FieldListComboBox.SelectedIndex = (-1)
 						Else
 							For I = 0 To FieldListComboBox.Items.Count - 1
 								If .TextMatrix(.Row, .Col) = GetItemString(FieldListComboBox, I) Then

@@ -381,13 +381,7 @@ CancelPressed:
             Next n
         End With
         FileClose(Unit)
-        Dim Cmdline As String
-        ' The path is quoted so that a directory containing spaces still reaches Notepad as one
-        ' argument.
-        Cmdline = "notepad.exe """
-        Cmdline &= FileName
-        Cmdline &= """"
-        ' Shell returns immediately and does not wait for Notepad to close.
-        Shell(Cmdline, AppWinStyle.NormalFocus)
+        ' Shown in the external text editor, as the other reports are.
+        DisplayTextFileInEditor(FileName)
 	End Sub
 End Class

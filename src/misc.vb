@@ -36,6 +36,8 @@ Module misc
                         Exit Function
                     Else
                         DisplayTextFileInEditor = True
+                        ' An outside editor sees no mapping of "\" joins, so on a "/" system it gets "/".
+                        If System.IO.Path.DirectorySeparatorChar = "/" Then TextFileName = Replace(TextFileName, "\", "/")
                         ' The file name is quoted so a path with spaces stays one argument. Style
                         ' 1 opens a normal window with focus.
                         Dim x As Integer = Shell(ExternalTextEditorCommandString & " " & """" & TextFileName & """", 1)

@@ -807,10 +807,12 @@ Module StateCU
     Private Sub WriteBD1()
         Reading = BaseName & ".BD1"
         Note(" Writing " & Reading)
-        Dim names As New List(Of String)(New String() {"Acreage", "Temperature", "Precipitation", "Potential Crop ET", "Effective Precip", "Irrigation Water Req"})
+        ' The time-series names are those of the GUI's list of model output names
+        ' (output_parameter_tokens), so its reports find them.
+        Dim names As New List(Of String)(New String() {"Total Irrigated Acreage", "Temperature", "Precipitation", "Potential Crop ET", "Effective Precip", "Irrigation Water Reqt"})
         Dim units As New List(Of String)(New String() {"ACRES", "DEGF", "INCHES", "ACFT", "ACFT", "ACFT"})
         If IWatSup > 0 Then
-            names.AddRange(New String() {"Historic Diversion", "Farm Deliveries", "CU from Surface Water", "Groundwater Pumping", "CU from Ground Water", "Shortage", "Non-consumed Surface"})
+            names.AddRange(New String() {"River Diversion", "Farm Headgate Delivery", "SW to CU", "GW Diversion", "GW CU", "CU Shortage", "SW_Non_Consumed"})
             For i As Integer = 1 To 7 : units.Add("ACFT") : Next
         End If
         Using w As New BinaryWriter(File.Create(Reading))
