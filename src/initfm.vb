@@ -256,9 +256,11 @@ Friend Class initfm
             ' File number 2 is closed before the log is shown.
             FileClose(2)
             If isuccess = 0 Then
-                ' ilogsw tells ShowLogFile who called it: 1 after a run without a success line, 2
-                ' from the Results menu.
+                ' ilogsw (1 after a run without a success line, 2 from the Results menu) is read
+                ' only by frmFortranLog, the log window that ShowLogFile's editor display replaced;
+                ' that window's caption for a failed run is set here.
                 ilogsw = 1
+                Label6.Text = "Unsuccessful Simulation"
                 ShowLogFile()
             Else
                 Label6.Text = "Simulation Performed"
@@ -296,7 +298,8 @@ Friend Class initfm
     End Sub
     Public Sub mnuToolsLog_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuToolsLog.Click
         ilogsw = 2
-        If Not My.Computer.FileSystem.FileExists(logfile) Then
+        ' The log is looked for where ShowLogFile opens it, not in the current folder.
+        If Not My.Computer.FileSystem.FileExists(datapath & logfile) Then
             MsgBox("Log file does not exist - rerun simulation.")
         Else
             ShowLogFile()
@@ -607,7 +610,8 @@ Friend Class initfm
                 Exit Sub
             End If
         End If
-        For Each frm In My.Application.OpenForms
+        ' A copy of the list is walked, as each Close takes its form out of OpenForms.
+        For Each frm In New ArrayList(My.Application.OpenForms)
             If frm.Tag = Me.Tag Then
             Else
                 frm.Close()
@@ -624,6 +628,8 @@ Friend Class initfm
         ' exits, and the repaint after it checks the log.
         irun = 1
         Dim retval As Integer = Shell(symlogpath, 1, True)
+        ' A model run that shows no window of its own leaves nothing to repaint, so ask for it.
+        Me.Invalidate()
     End Sub
     Public Sub wbsum_new_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles wbsum_new.Click
         frmWBSum_New.Show()
