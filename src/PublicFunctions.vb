@@ -211,6 +211,8 @@ Partial Module PublicFunctions
         ' DataSet.Clear removes the rows of every table but keeps the table definitions, so the
         ' next wizard run can reuse the same tables.
         StateCUDataSet.Clear()
+        ' The fixed list of model output names lives in the same set; it is filled again.
+        bpopulatedatatables()
         StateCUSourceDataSet.Clear()
         StateCUTargetDataSet.Clear()
         ' This always returns True; callers cannot detect a failure through the return value.
