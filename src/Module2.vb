@@ -38,7 +38,7 @@ Module Module2
     End Sub
 
     ''' <summary>
-    ''' Prefixes datapath, adding one "\" if needed, unless the second character is ":". The result
+    ''' Prefixes datapath, adding one "\" if it ends in no separator, unless the name is absolute. The result
     ''' comes back through the argument, and the Boolean result is never set. datapath must not be
     ''' empty, since Mid with a start of 0 raises an error.
     ''' </summary>
@@ -46,7 +46,7 @@ Module Module2
         If Mid(filenam3, 2, 1) = ":" Or Mid(filenam3, 1, 1) = "/" Then
             filenam3 = filenam3
         Else
-            If Mid(datapath, Len(datapath), 1) = "\" Then
+            If Mid(datapath, Len(datapath), 1) = "\" Or Mid(datapath, Len(datapath), 1) = "/" Then
                 filenam3 = datapath & filenam3
             Else
                 filenam3 = datapath & "\" & filenam3
@@ -61,7 +61,7 @@ Module Module2
         If Mid(filenam3, 2, 1) = ":" Or Mid(filenam3, 1, 1) = "/" Then
             filenam3 = filenam3
         Else
-            If Mid(gispath, Len(gispath), 1) = "\" Then
+            If Mid(gispath, Len(gispath), 1) = "\" Or Mid(gispath, Len(gispath), 1) = "/" Then
                 filenam3 = gispath & filenam3
             Else
                 filenam3 = gispath & "\" & filenam3
