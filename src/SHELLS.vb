@@ -1,8 +1,4 @@
 ' SHELL: to be written (lead's compile placeholders).
-Partial Friend Class frmStrucControl
-    Sub SaveCCUfile()
-    End Sub
-End Class
 Partial Module PublicFunctions
     Sub CreateKBCFileFromTargetDataset(ByVal myFileName As String)
     End Sub

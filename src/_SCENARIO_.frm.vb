@@ -35,8 +35,9 @@ Partial Friend Class frmStrucControl
 		TMPismcar = ismcar
 
         Dim myPic As System.Windows.Forms.Panel
-        ' Every tab panel gets the same bounds so they stack in one place, and bringing panel 0 to
-        ' the front shows the first tab. With y = 80 and height 250 the panels end at 330, inside
+        ' Every tab panel gets the same bounds so they stack in one place, and bringing the selected
+        ' tab's panel to the front shows that tab (the strip keeps its tab when the form is shown
+        ' again). With y = 80 and height 250 the panels end at 330, inside
         ' the 380 form height.
         For Rching = 0 To fraTab.Count - 1
             myPic = fraTab.Item(Rching)
@@ -44,7 +45,7 @@ Partial Friend Class frmStrucControl
             myPic = Nothing
         Next Rching
 
-        fraTab.Item(0).BringToFront()
+        fraTab.Item(TabStrip1.SelectedItem.Index - 1).BringToFront()
 
         txtComment1.Text = scencom1
         txtComment2.Text = scencom2
@@ -368,9 +369,8 @@ Partial Friend Class frmStrucControl
                     eachCropName = ""
                     eachCropNum = ""
 
-                    ' This branch loops over the same cropdata and intKBCcount as the method 1
-                    ' branch, after GetCropListFromKPMfile.
-                    For I = 1 To intKBCcount
+                    ' GetCropListFromKPMfile fills cropdata and counts the crops in intKPMcount.
+                    For I = 1 To intKPMcount
                         If ParseCropName(cropdata(I), ".", eachCropName, eachCropNum) = True Then
                             Combo1.Items.Add(Trim(eachCropName.ToLower))
                             Combo2.Items.Add(Trim(eachCropName.ToLower))
@@ -459,6 +459,8 @@ Partial Friend Class frmStrucControl
         ElseIf iddc = 0 Then
             Check2.CheckState = System.Windows.Forms.CheckState.Unchecked
         End If
+        ' From here on the option handlers check the user's choices against the input files.
+        Initializing = False
 
         Exit Sub
 
@@ -589,7 +591,16 @@ WinLoadErr:
             ' The save writes ccufile through Save first and then calls SaveCCUfile, before the
             ' form closes.
             ExistingFile = ccufile
-            Save(ExistingFile)
+            If SaveAsFileName = "" Then
+                Save(ExistingFile)
+            Else
+                ' Save As writes the options to the file chosen in mnuSaveAs_Click, which then
+                ' becomes the scenario's control file.
+                NewFileName = SaveAsFileName
+                SaveAs(ExistingFile, NewFileName)
+                If flgReplace = False Then Exit Sub
+                ccufile = NewFileName
+            End If
 
 
             Call SaveCCUfile()
@@ -613,4 +624,191 @@ WinLoadErr:
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' Save As: asks for the new control file name, then checks and writes the options through
+    ''' mnuSave_Click. A reserved name asks again.
+    ''' </summary>
+    Public Sub mnuSaveAs_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSaveAs.Click
+        CommonDialog1Save.Filter = "Model Control Options (*.ccu)|*.ccu|All Files (*.*)|*.*"
+        CommonDialog1Save.FilterIndex = 1
+        Do
+            CommonDialog1Save.FileName = ""
+            CommonDialog1Save.InitialDirectory = datapath
+            CommonDialog1Save.Title = "Save Model Control Options"
+            ' SaveAs asks before replacing an existing file.
+            CommonDialog1Save.OverwritePrompt = False
+            If CommonDialog1Save.ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
+            ReserveCheck(CommonDialog1Save.FileName)
+            If flgFN = 0 Then Exit Do
+            MsgBox("Reserved Filename - Select a different filename.")
+        Loop
+
+        SaveAsFileName = CommonDialog1Save.FileName
+        mnuSave_Click(eventSender, eventArgs)
+        SaveAsFileName = ""
+    End Sub
+
+    ''' <summary>
+    ''' Writes the structure scenario's control file from the form's controls and the working
+    ''' values (TMP*) that the soil moisture and daily processing options hold, updating the
+    ''' globals to match. File 2 must be open on the old file and file 1 for output; both are
+    ''' closed here. The record order is the one openscen reads.
+    ''' </summary>
+    Sub SaveCCUfile()
+        Dim str1 As String
+        Dim I As Short
+        Dim eachCropName As String = ""
+        Dim eachCropNum As String = ""
+
+        '** Copy comment lines
+        Do
+            str1 = LineInput(2)
+            If Mid(str1, 1, 1) <> "#" Then Exit Do
+            PrintLine(1, str1)
+        Loop
+
+        scencom1 = txtComment1.Text
+        PrintLine(1, scencom1)
+        scencom2 = txtComment2.Text
+        PrintLine(1, scencom2)
+        scencom3 = txtComment3.Text
+        PrintLine(1, scencom3)
+
+        intInpBegYr = CShort(txtInpBegYr.Text)
+        intInpEndYr = CShort(txtInpEndYr.Text)
+        If CUCalcOption1.Checked Then
+            ioption = 1
+        ElseIf CUCalcOption5.Checked Then
+            ioption = 5
+        End If
+        If EffPrecOption0.Checked Then
+            iprec = 0
+        ElseIf EffPrecOption1.Checked Then
+            iprec = 1
+        ElseIf EffPrecOption2.Checked Then
+            iprec = 2
+        ElseIf EffPrecOption3.Checked Or EffPrecOption4.Checked Then
+            If EffPrecOption3.Checked Then iprec = 3 Else iprec = 4
+            cn(1) = CSng(Val(EffPrecParam1TextBox.Text))
+        ElseIf EffPrecOption5.Checked Then
+            iprec = 5
+            cn(1) = CSng(Val(EffPrecParam1TextBox.Text))
+            cn(2) = CSng(Val(EffPrecParam2TextBox.Text))
+            cn(3) = CSng(Val(EffPrecParam3TextBox.Text))
+        End If
+
+        PrintLine(1, intInpBegYr, TAB(7), intInpEndYr, TAB(40), "- nyr1, nyr2 - begin year, end year of simulation")
+        PrintLine(1, Trim(Str(ioption)), TAB(40), "- flag1 - consumptive use option (1=BC, 2=""other uses"", 3=PM, 4=Hargreaves, 5=ASCE Standardized Penman-Monteith)")
+        Select Case iprec
+            Case 3, 4
+                PrintLine(1, Trim(Str(iprec)), TAB(5), Trim(Str(cn(1))), TAB(40), "- rn_xco - monthly precipitation method (0=none, 1=SCS monthly method, 2=USBR monthly method, 3=total daily max, 4=fraction of total daily, 5=SCS NEH)")
+            Case 5
+                PrintLine(1, Trim(Str(iprec)), TAB(5), Trim(Str(cn(1))), TAB(13), Trim(Str(cn(2))), TAB(21), Trim(Str(cn(3))), TAB(40), "- rn_xco - monthly precipitation method (0=none, 1=SCS monthly method, 2=USBR monthly method, 3=total daily max, 4=fraction of total daily, 5=SCS NEH)")
+            Case Else
+                PrintLine(1, Trim(Str(iprec)), TAB(40), "- rn_xco - monthly precipitation method (0=none, 1=SCS monthly method, 2=USBR monthly method, 3=total daily max, 4=fraction of total daily, 5=SCS NEH)")
+        End Select
+        PrintLine(1, Trim(Str(iclim)), TAB(40), "- iclim - model analysis type (0=climate station scenario (unit CU), 1=structure scenario)")
+
+        If optionWatSupNo.Checked Then
+            iwatsup = 0
+        ElseIf optionWatRtYes.Checked Then
+            iwatsup = 2
+        ElseIf optionGWYes.Checked Then
+            iwatsup = 4
+        Else
+            iwatsup = 1
+        End If
+        PrintLine(1, Trim(Str(iwatsup)), TAB(40), "- isuply - water supply option (0=none (PCU only), 1=water supply limited by structure, 2=water rights considered, 4=ground water)")
+        If optionDetailInpSum.Checked Then inpsum = 1 Else inpsum = 0
+        PrintLine(1, Trim(Str(inpsum)), TAB(40), "- sout - type of input summary (*.sum) output file (0 = basic, 1 = detailed)")
+
+        ' Soil moisture: 1 is user initialized and 2 a presimulation, which openscen reads back as
+        ' ismsw 1 with ipresim 1.
+        If chkSM.CheckState = System.Windows.Forms.CheckState.Checked Then ismsw = 1 Else ismsw = 0
+        ipresim = TMPipresim
+        is1 = TMPis1
+        is2 = TMPis2
+        is3 = TMPis3
+        iprytsm = TMPiprytsm
+        ismcar = TMPismcar
+        PrintLine(1, Trim(Str(ismsw * (1 + ipresim))), TAB(40), "- ism - consider soil moisture (0=do not consider soil mosture, 1=consider-user initialized, 2=consider-run presimulation to initialize)")
+        PrintLine(1, Format(is1, "0.00") & " " & Format(is2, "0.00") & " " & Format(is3, "0.00"), TAB(40), "- initial soil moisture content for senior, junior, other parcels (fraction of capacity for each type)")
+        PrintLine(1, Trim(Str(iprytsm)), TAB(40), "- iprytsm - operate soil moisture (0=by proration, 1=by priority)")
+        PrintLine(1, Trim(Str(ismcar)), TAB(40), "- ismcar - default annual carry over soil moisture coefficient (fraction)")
+
+        ' Output level 4 is level 3 plus the land-category water budget of one structure, whose ID
+        ' follows the level.
+        If Option2.Checked Then
+            iout1 = 2
+        ElseIf Option3.Checked Then
+            iout1 = 3
+        Else
+            iout1 = 1
+        End If
+        If iout1 = 3 And FourWBCheck.Checked Then
+            iout1 = 4
+            s4WBStrID = Trim(Mid(FourWBCombo.Text, 1, 12))
+        End If
+        If iout1 = 4 Then str1 = "4 " & s4WBStrID Else str1 = Trim(Str(iout1))
+        PrintLine(1, str1, TAB(40), "- typout - output report level (0=*.sum, 1=0 + *.cir, *.wsl, 2=1 + *swb, 3=2 + *.dwb, 4=3 + *.4wb)")
+
+        ' Each subirrigated crop is written under the full name it was listed from.
+        iflood = 0
+        If SubIrrCheckBox.Checked Then
+            For Each cboCrop As System.Windows.Forms.ComboBox In New System.Windows.Forms.ComboBox() {Combo1, Combo2, Combo3, Combo4, Combo5}
+                If cboCrop.Text <> "" Then
+                    iflood = iflood + 1
+                    strRepCrop(iflood) = cboCrop.Text
+                    For I = 1 To IIf(ioption = 5, intKPMcount, intKBCcount)
+                        If ParseCropName(cropdata(I), ".", eachCropName, eachCropNum) Then
+                            If Trim(eachCropName.ToLower) = cboCrop.Text And (ioption <> 1 Or Trim(eachCropNum.ToLower) = "tr21") Then strRepCrop(iflood) = Trim(cropdata(I))
+                        End If
+                    Next I
+                End If
+            Next
+        End If
+        PrintLine(1, Trim(Str(iflood)), TAB(40), "- iflood - number of subirrigated crops; if iflood>1 then read iflood lines of crop names")
+        For I = 1 To iflood
+            PrintLine(1, strRepCrop(I))
+        Next I
+
+        If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then iddc = 1 Else iddc = 0
+        PrintLine(1, Trim(Str(iddc)), TAB(40), "- ddscw - switch to create StateMod format output (0=no, 1=yes-in calendar year, 2=yes-in water year)")
+        idaily = TMPidaily
+        PrintLine(1, Trim(Str(idaily)), TAB(40), "- idaily - operate daily precprocessor (1=daily diversions w/ daily admin, 2=daily div w/ mo admin, 3=daily div w/ single admin, 4=mo div w/ mo admin, 5=mo div w/ single admin)")
+        iwrad = Trim(TMPiwrad)
+        PrintLine(1, iwrad, TAB(40), "- administration number for CU by priority")
+        If Drain1RadioButton.Checked Then
+            idrain = 1
+        ElseIf Drain2RadioButton.Checked Then
+            idrain = 2
+        Else
+            idrain = 0
+        End If
+        PrintLine(1, Trim(Str(idrain)), TAB(40), "- idrain, consider supply from drains (0=no drain file, 1=use drain supply file, 2=use drain supply file with negative values allowed - special case only)")
+        If FillAggrStrRadioButton.Checked Then
+            imiss2 = 1
+        ElseIf FillAllRadioButton.Checked Then
+            imiss2 = 2
+        ElseIf FillClimDiv0RadioButton.Checked Then
+            imiss2 = 3
+        ElseIf FillClimOnlyRadioButton.Checked Then
+            imiss2 = 4
+        ElseIf FillDiv0RadioButton.Checked Then
+            imiss2 = 5
+        Else
+            imiss2 = 0
+        End If
+        PrintLine(1, Trim(Str(imiss2)), TAB(40), "- imiss, missing data fill options: 0=none, 1=Fill div using avg shortage, 2=Fill clim w/ hist avg & div w/ hist avg, 3=Fill clim w/ hist avg & div w/ 0, 4=Fill clim w/ hist avg & do not fill div, 5=Fill div w/ 0 & do not fill clim")
+
+        FileClose(1)
+        FileClose(2)
+
+        scenfl = ccufile
+        frmScenSave.ShowDialog()
+    End Sub
+
+    ' The file chosen by Save As while mnuSave_Click writes to it; "" for a plain Save.
+    Private SaveAsFileName As String = ""
 End Class

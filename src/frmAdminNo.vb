@@ -414,7 +414,9 @@ mnuSaveAs_Click_Error:
                     Next k
                 Next j
             Next i
-        ElseIf (frmDailyProcessing.Option2.Enabled Or frmDailyProcessing.Option4.Enabled) Then
+        ' frmDailyProcessing enables its monthly administration methods (2 and 4) exactly when
+        ' admfile is given; its controls read as disabled while this form is shown over it.
+        ElseIf admfile <> "" Then
             Label1.Text = "Monthly Administration Data:"
             ReserveCheck(admfile)
             If flgFN = 1 Then mnuSave.Enabled = False

@@ -209,8 +209,8 @@ Friend Class frmClimControl
 			End With
 		Next i
 		
-		'Initialize the tab
-		fraTabclim(0).BringToFront() 
+		'Show the selected tab (the strip keeps its tab when the form is shown again)
+		fraTabclim(TabStripclim.SelectedItem.Index - 1).BringToFront() 
 		
 		'Set labels to valid file values
 		txtComent1.Text = scencom1

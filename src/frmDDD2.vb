@@ -231,7 +231,7 @@ Friend Class frmDDD2
         Dim ylabel As String = "Daily Diversion (CFS)"
         xlabel = "Date"
         Dim chartTitle As String
-        chartTitle = Label1.Text & " " & ListBox1.SelectedItem.ToString
+        chartTitle = Label1.Text
         ExcelCharting.CreateExcelChartFromDailyClimateDataDataGridView(dgv_daily_values, "DailyClimateDataChart.xlt", xlabel, ylabel, chartTitle)
 
     End Sub

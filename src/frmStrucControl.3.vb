@@ -70,7 +70,7 @@ Partial Friend Class frmStrucControl
     ''' Copies the check state onto all five combo boxes; the enabled state of the check box is
     ''' handled in SubIrrCheckBox_EnabledChanged.
     ''' </summary>
-    Private Sub SubIrrCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SubIrrCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SubIrrCheckBox.CheckedChanged
         If SubIrrCheckBox.Checked Then
             Combo1.Enabled = True
             Combo2.Enabled = True
@@ -90,7 +90,7 @@ Partial Friend Class frmStrucControl
     ''' The combo boxes stay enabled only while the check box is both enabled and checked. Disabling
     ''' the check box disables them even when it stays checked.
     ''' </summary>
-    Private Sub SubIrrCheckBox_EnabledChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub SubIrrCheckBox_EnabledChanged(ByVal sender As Object, ByVal e As EventArgs) Handles SubIrrCheckBox.EnabledChanged
         If SubIrrCheckBox.Enabled Then
             If SubIrrCheckBox.Checked Then
                 Combo1.Enabled = True
@@ -436,6 +436,202 @@ Partial Friend Class frmStrucControl
             End If
         Else
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The monthly time step takes effective precipitation methods 0 to 2 only.
+    ''' </summary>
+    Private Sub CUCalcOption1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CUCalcOption1.CheckedChanged
+        If eventSender.Checked Then
+            EffPrecOption0.Enabled = True
+            EffPrecOption1.Enabled = True
+            EffPrecOption2.Enabled = True
+            EffPrecOption3.Enabled = False
+            EffPrecOption4.Enabled = False
+            EffPrecOption5.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The daily time step takes all six effective precipitation methods.
+    ''' </summary>
+    Private Sub CUCalcOption5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CUCalcOption5.CheckedChanged
+        If eventSender.Checked Then
+            EffPrecOption0.Enabled = True
+            EffPrecOption1.Enabled = True
+            EffPrecOption2.Enabled = True
+            EffPrecOption3.Enabled = True
+            EffPrecOption4.Enabled = True
+            EffPrecOption5.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the parameter boxes that a method takes (none, one or three). They are filled from cn
+    ''' only when the file already uses that method, so a value meant for another method is not
+    ''' carried over; otherwise they hold 0, which the boxes' Validating handlers accept for a box
+    ''' that the method does not use.
+    ''' </summary>
+    Private Sub ShowEffPrecParams(ByVal strLabel As String, ByVal intBoxes As Short, ByVal intMethod As Short)
+        Dim boxes() As System.Windows.Forms.TextBox = {EffPrecParam1TextBox, EffPrecParam2TextBox, EffPrecParam3TextBox}
+        EffPrecParamLabel.Text = strLabel
+        EffPrecParamLabel.Enabled = (intBoxes > 0)
+        For i As Short = 0 To 2
+            boxes(i).Enabled = (i < intBoxes)
+            If i < intBoxes Then
+                boxes(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            Else
+                boxes(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+            End If
+            If i < intBoxes And iprec = intMethod Then boxes(i).Text = CStr(cn(i + 1)) Else boxes(i).Text = "0"
+        Next i
+    End Sub
+
+    Private Sub EffPrecOption0_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EffPrecOption0.CheckedChanged
+        If eventSender.Checked Then ShowEffPrecParams("", 0, 0)
+    End Sub
+
+    ''' <summary>
+    ''' Methods 1 and 2 need the precipitation file of the CU time step: monthly for ioption 1,
+    ''' daily for ioption 5. Without it the choice goes back to None.
+    ''' </summary>
+    Private Sub EffPrecOption1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EffPrecOption1.CheckedChanged
+        If eventSender.Checked Then
+            If Not Initializing Then
+                If ioption = 1 And pptfile = "" Then
+                    MsgBox("Unable to select effective precipitation method 1 until a monthly precipitation file is defined.")
+                    EffPrecOption0.Checked = True
+                    Exit Sub
+                ElseIf ioption = 5 And pdyfile = "" Then
+                    MsgBox("Unable to select effective precipitation method 1 until a daily precipitation file is defined.")
+                    EffPrecOption0.Checked = True
+                    Exit Sub
+                End If
+            End If
+            ShowEffPrecParams("", 0, 1)
+        End If
+    End Sub
+
+    Private Sub EffPrecOption2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EffPrecOption2.CheckedChanged
+        If eventSender.Checked Then
+            If Not Initializing Then
+                If ioption = 1 And pptfile = "" Then
+                    MsgBox("Unable to select effective precipitation method 2 until a monthly precipitation file is defined.")
+                    EffPrecOption0.Checked = True
+                    Exit Sub
+                ElseIf ioption = 5 And pdyfile = "" Then
+                    MsgBox("Unable to select effective precipitation method 2 until a daily precipitation file is defined.")
+                    EffPrecOption0.Checked = True
+                    Exit Sub
+                End If
+            End If
+            ShowEffPrecParams("", 0, 2)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Methods 3 to 5 are daily methods: refused with the monthly time step, and needing the daily
+    ''' precipitation file with the daily one. A refused choice goes back to None.
+    ''' </summary>
+    Private Function EffPrecDailyMethodRefused(ByVal intMethod As Short) As Boolean
+        If Initializing Then Return False
+        If ioption = 1 Then
+            MsgBox("Effective precipitation method " & intMethod & " is not valid for monthly Blaney-Criddle ET Method.")
+        ElseIf ioption = 5 And pdyfile = "" Then
+            MsgBox("Unable to select effective precipitation method " & intMethod & " until a daily precipitation file is defined.")
+        Else
+            Return False
+        End If
+        EffPrecOption0.Checked = True
+        Return True
+    End Function
+
+    Private Sub EffPrecOption3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EffPrecOption3.CheckedChanged
+        If eventSender.Checked Then
+            If EffPrecDailyMethodRefused(3) Then Exit Sub
+            ShowEffPrecParams("Daily precip. max (in):", 1, 3)
+        End If
+    End Sub
+
+    Private Sub EffPrecOption4_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EffPrecOption4.CheckedChanged
+        If eventSender.Checked Then
+            If EffPrecDailyMethodRefused(4) Then Exit Sub
+            ShowEffPrecParams("Precip. fraction (0.0-1.0):", 1, 4)
+        End If
+    End Sub
+
+    Private Sub EffPrecOption5_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EffPrecOption5.CheckedChanged
+        If eventSender.Checked Then
+            If EffPrecDailyMethodRefused(5) Then Exit Sub
+            ShowEffPrecParams("Curve numbers (I, II, III):", 3, 5)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The land-category water budget (*.4WB, output level 4) adds to output level 3 only.
+    ''' </summary>
+    Private Sub Option3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Option3.CheckedChanged
+        FourWBCheck.Enabled = Option3.Checked
+    End Sub
+
+    ''' <summary>
+    ''' With water supply, water rights and ground water can be chosen and every output level is
+    ''' offered. Without it both are No and only the first output level is offered, as Load does
+    ''' for ISUPLY 0.
+    ''' </summary>
+    Private Sub optionWatSupYes_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optionWatSupYes.CheckedChanged
+        If Not eventSender.Checked Then
+            optionWatRtNo.Checked = True
+            optionGWNo.Checked = True
+            Option1.Checked = True
+        End If
+        optionWatRtYes.Enabled = eventSender.Checked
+        optionWatRtNo.Enabled = eventSender.Checked
+        optionGWYes.Enabled = eventSender.Checked
+        optionGWNo.Enabled = eventSender.Checked
+        Option2.Enabled = eventSender.Checked
+        Option3.Enabled = eventSender.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Ground water (ISUPLY 4) and water rights (ISUPLY 2) exclude each other: while ground water
+    ''' is on, water rights are No and locked.
+    ''' </summary>
+    Private Sub optionGWYes_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles optionGWYes.CheckedChanged
+        If eventSender.Checked Then optionWatRtNo.Checked = True
+        optionWatRtYes.Enabled = Not eventSender.Checked
+        optionWatRtNo.Enabled = Not eventSender.Checked
+    End Sub
+
+    ''' <summary>
+    ''' The soil moisture options can be edited only while soil moisture is considered.
+    ''' </summary>
+    Private Sub chkSM_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkSM.CheckStateChanged
+        cmdEditSM.Enabled = (chkSM.CheckState = System.Windows.Forms.CheckState.Checked)
+    End Sub
+
+    ''' <summary>
+    ''' Edits the soil moisture options that SaveCCUfile writes (TMPis1-3, TMPiprytsm, TMPismcar,
+    ''' TMPipresim). Each box starts from the current value; Cancel (an empty answer) keeps it.
+    ''' </summary>
+    Private Sub cmdEditSM_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdEditSM.Click
+        Dim strTitle As String = "StateCU - Soil Moisture Options"
+        Dim strInput As String
+
+        strInput = InputBox("Initial soil moisture, senior junior other:", strTitle, Format(TMPis1, "0.00") & " " & Format(TMPis2, "0.00") & " " & Format(TMPis3, "0.00"))
+        If strInput <> "" Then
+            If Not GetThreeNumbersFromString(strInput, TMPis1, TMPis2, TMPis3) Then MsgBox("Three initial soil moisture fractions are needed.")
+        End If
+        strInput = InputBox("Operate soil moisture: 0 proration, 1 priority", strTitle, CStr(TMPiprytsm))
+        If strInput <> "" Then TMPiprytsm = Val(strInput)
+        strInput = InputBox("Carry-over soil moisture coefficient:", strTitle, CStr(TMPismcar))
+        If strInput <> "" Then TMPismcar = Val(strInput)
+        strInput = InputBox("Initialize: 1 by user, 2 by presimulation", strTitle, CStr(TMPipresim + 1))
+        If strInput <> "" Then TMPipresim = IIf(Val(strInput) = 2, 1, 0)
+    End Sub
+
+    Private Sub cmdDailyProcessingSwitch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDailyProcessingSwitch.Click
+        frmDailyProcessing.ShowDialog()
     End Sub
 
 End Class
