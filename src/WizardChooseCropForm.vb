@@ -17,6 +17,10 @@ Public Class WizardChooseCropForm
         Dim crop_count As Short = 0
         Dim crop_acres_total As Single = 0
 
+        ' The grid row still in edit is committed, so the file writers' Select("select_crop") sees it too.
+        CropListDataGridView.EndEdit()
+        Me.BindingContext(CropListDataGridView.DataSource).EndCurrentEdit()
+
         'check that a crop is selected
         For Each DataRow In StateCUDataSet.Tables("wizard_crop_list").Rows
             If DataRow.Item("select_crop") Then

@@ -643,12 +643,12 @@ Public Class WizardChooseStructureForm
 
             ' Same pattern as the structure info button: slot 0 stays empty, and each click opens
             ' a new non-modal DivTotal preview.
-            Dim StructureDivTotalFormObjectArray(.SelectedRows.Count) As DiversionDataPreviewForm
+            Dim StructureDivTotalFormObjectArray(.SelectedRows.Count) As DiversionTypeDataPreviewForm
             Dim DataPointer As Integer = 0
             Me.Cursor = Cursors.WaitCursor
             For Each dgr As DataGridViewRow In .SelectedRows
                 DataPointer = DataPointer + 1
-                StructureDivTotalFormObjectArray(DataPointer) = New DiversionDataPreviewForm
+                StructureDivTotalFormObjectArray(DataPointer) = New DiversionTypeDataPreviewForm
                 StructureDivTotalFormObjectArray(DataPointer).WDID = dgr.Cells("WDID").Value
                 StructureDivTotalFormObjectArray(DataPointer).Show()
             Next

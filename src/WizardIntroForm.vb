@@ -9,6 +9,8 @@ Public Class WizardIntroForm
         ' Example: a drive letter of "C:" gives "C:\CDSS\DATA\STATECUWIZARD"; the letter must not
         ' end in a backslash.
         datapath = installation_drive_letter & "\CDSS\DATA\STATECUWIZARD"
+        ' A drive-less (POSIX) installation gets the rooted "/CDSS/DATA/STATECUWIZARD" that the path tests take as absolute.
+        If installation_drive_letter = "" Then datapath = Replace(datapath, "\", "/")
         ' CreateDirectory also makes any missing parent folders, so the whole path is built on a
         ' fresh drive.
         If My.Computer.FileSystem.DirectoryExists(datapath) = False Then My.Computer.FileSystem.CreateDirectory(datapath)

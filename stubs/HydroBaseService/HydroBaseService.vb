@@ -1,7 +1,7 @@
 ' Stand-in for the HydroBase web service (hbwebservice/statecu.asmx, namespace
 ' http://www.zalmenex.state.co.us/) that the program's wizard and data preview forms call through the
 ' SOAP proxy in src/us/co/state/zalmenex/www; the real service cannot be reached from here. This
-' console program answers the 22 operations that the program calls, in SOAP 1.1 document/literal
+' console program answers the 23 operations that the program calls, in SOAP 1.1 document/literal
 ' wrapped form, on http://127.0.0.1:<port>/ (port 8089 or the first argument), filtering the made-up
 ' data in hydrobase-data.xml beside it (or the file named by the second argument).
 ' Start: mono HydroBaseService.exe [port] [datafile]
@@ -43,7 +43,8 @@ Module HydroBaseService
         {"CropCCH", "CU_method_crop_num:int cropname plantingmon:int plantingday:int harvestmon:int harvestday:int " &
             "daystofullcover:int lengthofseason:int tempearlymoisture:float templatemoisture:float madlevel:float " &
             "initialroot:float maxroot:float AvailWaterHoldingCap:float maxappdepth:float springfrostmethod " &
-            "fallfrostmethod daystofirstcut:int daysbetweencuts:int"}}
+            "fallfrostmethod daystofirstcut:int daysbetweencuts:int"},
+        {"CropKBC", "CU_method_crop_num:int cropname growthCurveType cuMethodFlag:int curveValue:int coefficient:float"}}
 
     ''' <summary>
     ''' One record of the data file or of an answer: its class, its field texts (plus link keys such
@@ -275,6 +276,22 @@ Module HydroBaseService
                 login("sessionDuration") = 60
                 Return New List(Of Rec) From {login}
             Case "GetCropsAll" : Return Table("CropCCH")
+            Case "GetCropBcCoeffs"
+                ' One record per point of each crop's coefficient curve.
+                Dim result As New List(Of Rec)
+                For Each c As Rec In Table("CropKBC")
+                    Dim xy() As String = c("curve").Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)
+                    For i As Integer = 0 To xy.Length - 2 Step 2
+                        Dim r As New Rec("CropKBC")
+                        For Each f As String In {"CU_method_crop_num", "cropname", "growthCurveType", "cuMethodFlag"}
+                            r(f) = c(f)
+                        Next
+                        r("curveValue") = xy(i)
+                        r("coefficient") = xy(i + 1)
+                        result.Add(r)
+                    Next
+                Next
+                Return result
             Case "GetWaterDistricts" : Return Table("WaterDistrict")
             Case "GetNorrevoCounties" : Return Table("County")
             Case "GetStructureList_WD"
