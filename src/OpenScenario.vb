@@ -82,6 +82,9 @@ Partial Module OpenScenario
         Dimensions.scenfull = filename
         Dimensions.scenario = Mid(filename, intFileSeparator + 1, intTotCharFilename - intFileSeparator)
         Dimensions.rcufile = Mid(filename, intFileSeparator + 1, intTotCharFilename)
+        ' The bare names (rcufile, the temp* copies) resolve in the scenario folder, as they do on
+        ' Windows, where the file dialog that picked the RCU made it the current folder.
+        If Dimensions.datapath <> "" Then ChDir(Dimensions.datapath)
         ' File number 1 is reused by the TMP, PPT, FD, CDS, DDR, ADM and ADD reads. Closing it
         ' here releases any handle left open by a Return False inside the FD, ADM or ADD reads of
         ' an earlier load.

@@ -241,4 +241,12 @@ Partial Module PublicFunctions
         CopyTablesFromSourceToTargetDataset("structures_efficiency", "structures_irrigation_method", "structures_max_pumping", "structures_gwmode")
     End Sub
 
+    Public Sub CopyCCHCopiedRecordsFromSourceToTargetDataset()
+        CopyTablesFromSourceToTargetDataset("cch_copied_records")
+    End Sub
+
+    Public Sub CopyCCHFileFromSourceToTargetDataset()
+        CopyTablesFromSourceToTargetDataset("crop_characteristics")
+    End Sub
+
 End Module

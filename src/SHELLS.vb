@@ -1,7 +1,5 @@
 ' SHELL: to be written (lead's compile placeholders).
 Partial Module PublicFunctions
-    Sub CreateKBCFileFromTargetDataset(ByVal myFileName As String)
-    End Sub
     Sub CreateMonthlySingleStructureFileFromDataTable(ByVal myFileName As String, ByVal headerLines() As String, ByVal commentRecords() As String, ByVal headerRecord As String, ByVal rows() As DataRow)
     End Sub
 End Module
