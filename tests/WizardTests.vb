@@ -144,6 +144,9 @@ Public Class WizardTests
         Assert.Equal(0, CInt(statecui.Dimensions.iclim))
         Assert.True(main.mnuData.Enabled)
         Assert.True(main.mnuClimStaInfo.Enabled)
+        ' The coefficient file that the crop step wrote reads back with the chosen crops.
+        Assert.True(statecui.Module2.GetCropListFromKBCfile())
+        Assert.Contains("ALFALFA.TR21", statecui.Dimensions.cropdata.Take(statecui.Dimensions.intKBCcount + 1).Select(Function(c) Trim(c)))
     End Sub
 
     <Fact>
