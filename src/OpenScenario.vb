@@ -865,7 +865,9 @@ ContinueWhileRecsCLI:
                 Dimensions.MyMsgBoxStyle = CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, MsgBoxStyle)
                 Dimensions.MyMsgBoxTitle = "Check STR File"
                 Dimensions.MyMsgBoxResponse = MsgBox(Dimensions.MyMsgBoxPrompt, Dimensions.MyMsgBoxStyle, Dimensions.MyMsgBoxTitle)
-                Exit Function
+                FileClose(5)
+                initfm_scenario_close()
+                Return False
             End If
 
             ' Weight lines are read directly: they are not checked for '#' and do not count as

@@ -156,10 +156,11 @@ Partial Module PublicFunctions
                     ' instead of widening the column. The wdid is cut to 12 characters.
                     f.WriteLine(Space(4 - j.ToString("###0").Length) & j.ToString("###0") & Space(1) & Left$(usedstructures(i), 12) & Space(12 - Left$(usedstructures(i), 12).Length) & Space(18) & Space(10 - totxacres.ToString(myformat).Length) & totxacres.ToString(myformat) & Space(10 - nacres.ToString.Length) & nacres.ToString())
 
+                    ' With no acreage at all every crop's share is 0 (not 0/0).
+                    If totxacres = 0 Then totxacres = 1
                     For k = 0 To nacres - 1
                         ' The fraction column is the crop's share of the structure total, for
-                        ' example 30 of 120 acres writes 0.250. If every acreage for the structure
-                        ' is zero, 0/0 gives NaN and the column reads NaN.
+                        ' example 30 of 120 acres writes 0.250.
                         f.WriteLine(Space(5) & Left$(xcultivars(k), 30) & Space(30 - Left$(xcultivars(k), 30).Length) & Space(10 - (xacres(k) / totxacres).ToString("0.000").Length) & (xacres(k) / totxacres).ToString("0.000") & Space(10 - xacres(k).ToString(myformat).Length) & xacres(k).ToString(myformat))
                     Next
 

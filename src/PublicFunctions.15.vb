@@ -655,7 +655,7 @@ Partial Module PublicFunctions
                 For p As Int16 = 1 To 12
                     out = out & Space(8 - Len(meantemp(p - 1).ToString("##0.00"))) & meantemp(p - 1).ToString("##0.00")
                 Next
-                out = out & Space(10 - Len(yend.ToString("##0.0"))) & yend.ToString("##0.00")
+                out = out & Space(10 - Len(yend.ToString("##0.00"))) & yend.ToString("##0.00")
 
                 sw.WriteLine(out)
             Next

@@ -687,9 +687,10 @@ ErrorHandler:
 			'MODFLOW-related climate info window
 			'UPGRADE_WARNING: Couldn't resolve default property of object frmClimInfo_Alternative.Label11. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			Label11.Text = "Select a climate station or field location:"
-            ' 2916 twips at 15 twips per pixel is about 194 pixels. That leaves room for Frame3,
-            ' which is shown only in field mode.
-            ListView1.Height = VB6.TwipsToPixelsY(2916)
+            ' 2916 twips at 15 twips per pixel is about 194 pixels at the form's design scale, which
+            ' ends the list just above Frame3, shown only in field mode. It is measured from Frame3
+            ' so that it holds at any scale.
+            ListView1.Height = Frame3.Top - ListView1.Top - 9
 			txtCounty.Enabled = False
 			txtHuc.Enabled = False
 			txtLatitude.Enabled = False
@@ -733,8 +734,9 @@ ErrorHandler:
 			AddWeightedStationButton.Visible = False
 			EditWeightedStationButton.Visible = False
 			EditCropTypesButton.Visible = False
-            ' 3900 twips is about 260 pixels, which fills the space Frame3 would use.
-            ListView1.Height = VB6.TwipsToPixelsY(3900)
+            ' 3900 twips is about 260 pixels at the design scale, which fills the space Frame3 would
+            ' use down to Frame1.
+            ListView1.Height = Frame1.Top - ListView1.Top - 7
 		End If
 		
 		'Now disable the rest of the buttons since the user can't do anything until a station is selected
@@ -1701,6 +1703,14 @@ ErrHandler:
     Private Sub ListView1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListView1.KeyUp
         ResetFormAfterListSelect()
     End Sub
+
+    ''' <summary>
+    ''' Mono validates every box of the form when it closes. As on Windows, a box is validated when
+    ''' the user leaves it, not again on closing.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return True
+    End Function
 
     ''' <summary>
     ''' None of these validators sets e.Cancel. They show a message and refocus the box, and the

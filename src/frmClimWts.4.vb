@@ -3,6 +3,51 @@ Option Explicit On
 Partial Friend Class frmClimWts
     Inherits System.Windows.Forms.Form
 
+    ''' <summary>
+    ''' Shows the structure or field being weighted: the one selected in Structure Information
+    ''' (selid) or in Climate Station Information (selid2, iclim = 0), or a blank new field when
+    ''' Climate Station Information adds one (ClimStaExists = 0). Combo index i is station i and
+    ''' index 0 is no station; selecting a station fills its slot's weights and adjustments.
+    ''' </summary>
+    Private Sub frmClimWts_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        Dim combos() As ComboBox = {Combo1, Combo2, Combo3, Combo4, Combo5}
+        Dim i, k As Short
+        ExitFlagfrmClimWts = 0
+        If iclim = 0 And ClimStaExists = 0 Then
+            ' The new field starts at the location of the station selected in the list.
+            CurrentStrIndex = 0
+            txtLat.Text = frmClimInfo_Alternative.txtLatitude.Text
+            txtElev.Text = frmClimInfo_Alternative.txtElevation.Text
+            TempStrLoc1 = frmClimInfo_Alternative.txtCounty.Text
+            TempStrLoc2 = frmClimInfo_Alternative.txtHuc.Text
+        Else
+            If iclim = 0 Then CurrentStrIndex = selid2 Else CurrentStrIndex = selid
+            ' Latitude and elevation as the calling form shows them (tmpLat, tmpElev).
+            txtLat.Text = tmpLat
+            txtElev.Text = tmpElev
+        End If
+        txtID.Text = Trim(StrID(CurrentStrIndex))
+        txtName.Text = Trim(StrName(CurrentStrIndex))
+        Combo1ListIndex = -1
+        Combo2ListIndex = -1
+        Combo3ListIndex = -1
+        Combo4ListIndex = -1
+        Combo5ListIndex = -1
+        For k = 0 To 4
+            combos(k).Items.Clear()
+            combos(k).Items.Add("")
+            For i = 1 To NumSta
+                combos(k).Items.Add(Sta_IDName(i))
+            Next i
+            combos(k).SelectedIndex = 0
+        Next k
+        For k = 1 To Val(NumWts(CurrentStrIndex))
+            For i = 1 To NumSta
+                If Trim(StaID(i)) = Trim(WtdClimID(CurrentStrIndex, k)) Then combos(k - 1).SelectedIndex = i
+            Next i
+        Next k
+        ok_to_validate = True
+    End Sub
     Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
         ' Flag 99 marks an exit from the menu, and FormClosing asks whether to save, the same as
         ' for an unflagged close.
@@ -40,6 +85,13 @@ Partial Friend Class frmClimWts
         End If
 
     End Sub
+    ''' <summary>
+    ''' Mono validates every box of the form when it closes. As on Windows, a box is validated when
+    ''' the user leaves it, not again on closing.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return True
+    End Function
     Private Sub frmClimWts_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason

@@ -196,7 +196,7 @@
         Me.dgv_daily_values.ContextMenuStrip = Me.ContextMenuStrip1
         Me.dgv_daily_values.Location = New System.Drawing.Point(15, 57)
         Me.dgv_daily_values.Name = "dgv_daily_values"
-        Me.dgv_daily_values.ReadOnly = True
+        Me.dgv_daily_values.ReadOnly = False
         Me.dgv_daily_values.RowHeadersWidth = 5
         Me.dgv_daily_values.RowHeadersWidthSizeMode = System.Windows.Forms.DataGridViewRowHeadersWidthSizeMode.DisableResizing
         Me.dgv_daily_values.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
