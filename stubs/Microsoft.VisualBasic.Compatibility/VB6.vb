@@ -13,6 +13,8 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Public Function Format(ByVal Expression As Object, Optional ByVal Style As String = "") As String
             If Style = "<" Then Return LCase(CStr(Expression))
             If Style = ">" Then Return UCase(CStr(Expression))
+            ' As in VB6, text that reads as a number is formatted as that number.
+            If TypeOf Expression Is String AndAlso IsNumeric(Expression) Then Expression = CDbl(Expression)
             Return Strings.Format(Expression, Style)
         End Function
 
