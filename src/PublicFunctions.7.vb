@@ -529,7 +529,7 @@ Partial Module PublicFunctions
     End Function
     ''' <summary>
     ''' Fixed layout of 95 characters: ID 1-12, latitude 13-18, elevation 19-27, filler 28-29,
-    ''' region1 30-39, filler 40-49, region2 50-57, filler 58-59, name 60-83, weight count 84-87,
+    ''' region1 30-49, region2 50-57, filler 58-59, name 60-83, weight count 84-87,
     ''' soil 88-95. Changing any width or filler shifts every later column.
     ''' </summary>
     Public Function ConstructMainSTRRecord1(ByRef StrID_ As String, ByRef StrLat_ As String, ByRef StrElev_ As String, ByRef StrReg1_ As String, _
@@ -545,7 +545,7 @@ Partial Module PublicFunctions
         Const StrIDW As Short = 12    'main station ID
         Const StrLatW As Short = 6    'structure latitude
         Const StrElevW As Short = 9   'structure elevation
-        Const StrReg1W As Short = 10  'structure region 1 description
+        Const StrReg1W As Short = 20  'structure region 1 description
         Const StrReg2W As Short = 8   'structure region 2 description
         Const StrNameW As Short = 24  'structure description
         Const NumWtsW As Short = 4    'number of weighted climate stations
@@ -558,8 +558,6 @@ Partial Module PublicFunctions
         ' These two blanks put region1 at column 30.
         xstr = xstr & Space(2)                          'filler
         xstr = xstr & left_justify(StrReg1_, StrReg1W)   'four character Region1
-        ' Ten blanks after the ten-character region1 field put region2 at column 50.
-        xstr = xstr & Space(10)                          'filler
         xstr = xstr & left_justify(StrReg2_, StrReg2W)   'six character Region2
         xstr = xstr & Space(2)                          'filler
         xstr = xstr & left_justify(StrName_, StrNameW)   'NAME
@@ -589,7 +587,7 @@ Partial Module PublicFunctions
         Const StrIDW As Short = 12    'main station ID
         Const StrLatW As Short = 6    'structure latitude
         Const StrElevW As Short = 9   'structure elevation
-        Const StrReg1W As Short = 10  'structure region 1 description
+        Const StrReg1W As Short = 20  'structure region 1 description
         Const StrReg2W As Short = 8   'structure region 2 description
         Const StrNameW As Short = 24  'structure description
         Const NumWtsW As Short = 4    'number of weighted climate stations
@@ -600,7 +598,6 @@ Partial Module PublicFunctions
         xstr = xstr & right_justify(StrElev_, StrElevW)  'Elevation-feet
         xstr = xstr & Space(2)                            'filler
         xstr = xstr & left_justify(StrReg1_, StrReg1W)   'four character Region1
-        xstr = xstr & Space(10)                           'filler
         xstr = xstr & left_justify(StrReg2_, StrReg2W)   'six character Region2
         xstr = xstr & Space(2)                            'filler
         xstr = xstr & left_justify(StrName_, StrNameW)   'NAME

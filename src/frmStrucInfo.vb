@@ -116,17 +116,16 @@ Friend Class frmStrucInfo
 
         ' Grey out location boxes and buttons until user selects a station id
         txtCounty.Enabled = False
-        ' These are OLE system colours: &H8000000F is the control face colour and &H80000005 the
-        ' window background.
-        txtCounty.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        ' The control face colour here, and the window background once a structure is selected.
+        txtCounty.BackColor = System.Drawing.SystemColors.Control
         txtHuc.Enabled = False
-        txtHuc.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        txtHuc.BackColor = System.Drawing.SystemColors.Control
         txtLatitude.Enabled = False
-        txtLatitude.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        txtLatitude.BackColor = System.Drawing.SystemColors.Control
         txtElevation.Enabled = False
-        txtElevation.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        txtElevation.BackColor = System.Drawing.SystemColors.Control
         txtSMCap.Enabled = False
-        txtSMCap.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        txtSMCap.BackColor = System.Drawing.SystemColors.Control
         Command8.Enabled = False
 
         Command3.Enabled = False
@@ -178,7 +177,7 @@ Friend Class frmStrucInfo
 
         ' Enable location boxes and buttons
         'UPGRADE_WARNING: Couldn't resolve default property of object txtCounty.BackColor. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-        txtCounty.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtCounty.BackColor = System.Drawing.SystemColors.Window
         ' Assigning Text below raises TextChanged, which copies the trimmed value straight back
         ' into StrLoc1(selid). The same happens for every box here, so merely selecting a
         ' structure rewrites its array entries.
@@ -188,12 +187,12 @@ Friend Class frmStrucInfo
         txtCounty.Text = Trim(StrLoc1(selid))
 
         'UPGRADE_WARNING: Couldn't resolve default property of object txtHuc.BackColor. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-        txtHuc.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtHuc.BackColor = System.Drawing.SystemColors.Window
         txtHuc.Enabled = True
         'UPGRADE_WARNING: Couldn't resolve default property of object StrLoc2(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         txtHuc.Text = Trim(StrLoc2(selid))
         'UPGRADE_WARNING: Couldn't resolve default property of object txtLatitude.BackColor. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-        txtLatitude.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtLatitude.BackColor = System.Drawing.SystemColors.Window
         txtLatitude.Enabled = True
         'UPGRADE_WARNING: Couldn't resolve default property of object StrLat(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         If StrLat(selid) = "-999" Then
@@ -203,7 +202,7 @@ Friend Class frmStrucInfo
         End If
 
         'UPGRADE_WARNING: Couldn't resolve default property of object txtElevation.BackColor. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-        txtElevation.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtElevation.BackColor = System.Drawing.SystemColors.Window
         txtElevation.Enabled = True
         'UPGRADE_WARNING: Couldn't resolve default property of object StrElev(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 
@@ -213,7 +212,7 @@ Friend Class frmStrucInfo
             txtElevation.Text = Trim(StrElev(selid))
         End If
         'UPGRADE_WARNING: Couldn't resolve default property of object txtSMCap.BackColor. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-        txtSMCap.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtSMCap.BackColor = System.Drawing.SystemColors.Window
         txtSMCap.Enabled = True
 
         'UPGRADE_WARNING: Couldn't resolve default property of object StrSoil(selid). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
