@@ -15,13 +15,13 @@ Friend Class frmClimControl
 			EffPrecParamLabel.Text = ""
 			EffPrecParamLabel.Enabled = False
 			EffPrecParam1TextBox.Text = ""
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam1TextBox.Enabled = False
 			EffPrecParam2TextBox.Text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.Text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -47,13 +47,13 @@ Friend Class frmClimControl
 			EffPrecParamLabel.Text = ""
 			EffPrecParamLabel.Enabled = False
 			EffPrecParam1TextBox.Text = ""
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam1TextBox.Enabled = False
 			EffPrecParam2TextBox.Text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.Text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -77,13 +77,13 @@ Friend Class frmClimControl
 			EffPrecParamLabel.Text = ""
 			EffPrecParamLabel.Enabled = False
 			EffPrecParam1TextBox.Text = ""
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam1TextBox.Enabled = False
 			EffPrecParam2TextBox.Text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.Text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -104,16 +104,16 @@ Friend Class frmClimControl
 			End If
 			EffPrecParamLabel.Text = "Daily precip. max (in):"
 			EffPrecParamLabel.Enabled = True
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
 			' The stored parameter is shown only when the file already uses this method. Otherwise
 			' the box starts blank, so a value meant for another method is not carried over.
 			If iprec = 3 Then EffPrecParam1TextBox.Text = CStr(cn(1)) Else EffPrecParam1TextBox.Text = ""
 			EffPrecParam1TextBox.Enabled = True
 			EffPrecParam2TextBox.Text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.Text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -134,14 +134,14 @@ Friend Class frmClimControl
 			End If
 			EffPrecParamLabel.Text = "Precip. fraction (0.0-1.0):"
 			EffPrecParamLabel.Enabled = True
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
 			If iprec = 4 Then EffPrecParam1TextBox.Text = CStr(cn(1)) Else EffPrecParam1TextBox.Text = ""
 			EffPrecParam1TextBox.Enabled = True
 			EffPrecParam2TextBox.Text = ""
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam2TextBox.Enabled = False
 			EffPrecParam3TextBox.Text = ""
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.InactiveBorder
 			EffPrecParam3TextBox.Enabled = False
 		End If
 	End Sub
@@ -162,7 +162,7 @@ Friend Class frmClimControl
 			End If
 			EffPrecParamLabel.Text = "Curve numbers (I, II, III):"
 			EffPrecParamLabel.Enabled = True
-			EffPrecParam1TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam1TextBox.BackColor = System.Drawing.SystemColors.Window
 			' Method 5 needs three curve numbers. All three boxes come from cn(1..3) only when the
 			' file already uses method 5.
 			If iprec = 5 Then
@@ -175,9 +175,9 @@ Friend Class frmClimControl
 				EffPrecParam3TextBox.Text = ""
 			End If
 			EffPrecParam1TextBox.Enabled = True
-			EffPrecParam2TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam2TextBox.BackColor = System.Drawing.SystemColors.Window
 			EffPrecParam2TextBox.Enabled = True
-			EffPrecParam3TextBox.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			EffPrecParam3TextBox.BackColor = System.Drawing.SystemColors.Window
 			EffPrecParam3TextBox.Enabled = True
 		End If
 	End Sub

@@ -479,9 +479,9 @@ Partial Friend Class frmStrucControl
         For i As Short = 0 To 2
             boxes(i).Enabled = (i < intBoxes)
             If i < intBoxes Then
-                boxes(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                boxes(i).BackColor = System.Drawing.SystemColors.Window
             Else
-                boxes(i).BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000B)
+                boxes(i).BackColor = System.Drawing.SystemColors.InactiveBorder
             End If
             If i < intBoxes And iprec = intMethod Then boxes(i).Text = CStr(cn(i + 1)) Else boxes(i).Text = "0"
         Next i
