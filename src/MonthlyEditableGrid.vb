@@ -224,5 +224,15 @@ Friend Class MonthlyEditableGrid
         str3 = Me.Label1.Text
         str4 = "MonthlyDiversionChart.xlt"
 
+        ' The chart reads the year from the first column and the months from the next twelve, so it
+        ' is given the rows without the Structure column.
+        Dim dgvChart As New DataGridView With {.ColumnCount = 14, .AllowUserToAddRows = False}
+        For Each drYear As DataRow In dtDivData.Rows
+            Dim values As New List(Of Object)(drYear.ItemArray)
+            values.RemoveAt(1)
+            dgvChart.Rows.Add(values.ToArray())
+        Next
+        CreateExcelChartFromMonthlyDataGridView(dgvChart, If(presw = 2, pvhYrFlg, ddhYrFlg) <> 0, str4, str2, str1, str3)
+
     End Sub
 End Class
