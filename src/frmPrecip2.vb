@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Monthly precipitation (*.tmp) of the station selected in frmClimInfo_Alternative: one grid
+''' Monthly precipitation (*.ppt) of the station selected in frmClimInfo_Alternative: one grid
 ''' row per year with the 12 months and the annual total.
 ''' </summary>
 Partial Friend Class frmPrecip2
