@@ -93,9 +93,6 @@ Module Module2
                 flgReplace = CStr(0)
             End If
             If iover = 1 Then
-                ' Both paths are lowercased by the "<" format so the comparison ignores case.
-                ' NewFileName is ByRef, so the caller's name is lowercased too.
-                NewFileName = VB6.Format(NewFileName, "<")
                 If Mid(ExistingFile, 2, 1) = ":" Or Mid(ExistingFile, 1, 1) = "/" Then
                     tfile = ExistingFile
                 Else
@@ -110,12 +107,11 @@ Module Module2
                 Else
                     temporary_file = datapath & "\temporar"
                 End If
-                tfile = VB6.Format(tfile, "<")
-                temporary_file = VB6.Format(temporary_file, "<")
                 ' When the target is the source itself, the source is first copied to "temporar"
                 ' in datapath and then deleted, and the copy becomes channel 2. Opening the target
                 ' for output first would empty the data before it is read.
-                If Trim(tfile) = Trim(NewFileName) Then
+                ' The paths stay as given for the file operations; only this comparison ignores case.
+                If StrComp(Trim(tfile), Trim(NewFileName), CompareMethod.Text) = 0 Then
                     isame = 1
                     FileClose(1)
                     FileClose(2)
@@ -191,8 +187,6 @@ ErrorHandler:
         Else
             temporary_file = datapath & "\temporar"
         End If
-        tfile = VB6.Format(tfile, "<")
-        temporary_file = VB6.Format(temporary_file, "<")
         FileClose(1)
         FileClose(2)
         If My.Computer.FileSystem.FileExists(temporary_file) Then

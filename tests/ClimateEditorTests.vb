@@ -126,7 +126,9 @@ Public Class ClimateEditorTests
                               End Sub)
         Assert.Equal("Weld", Mid(DataLine(Path.Combine(folder, "basin.cli"), "STATION1"), 30, 4))
 
+        ' Save As onto a file that already exists, whose replacement is confirmed.
         Dim newCli As String = Path.Combine(folder, "basin2.cli")
+        File.Copy(Path.Combine(folder, "basin.cli"), newCli)
         Dim scenSaveShown As Boolean
         InClimateInfo(folder, Sub(climInfo)
                                   Assert.Equal("Weld", climInfo.txtCounty.Text)
@@ -142,9 +144,9 @@ Public Class ClimateEditorTests
                                            End Sub)
                               End Sub)
         Assert.True(scenSaveShown)
-        Assert.Empty(Shown)
+        Assert.StartsWith("The file " & newCli & " already exists.", Assert.Single(Shown))
         Assert.Equal(" 40.75", Mid(DataLine(newCli, "STATION2"), 13, 6))
-        Assert.Contains(File.ReadAllLines(Path.Combine(folder, "basin.rcu")), Function(line) line.StartsWith("ClimateStation = ") AndAlso line.EndsWith("basin2.cli"))
+        Assert.Contains(File.ReadAllLines(Path.Combine(folder, "basin.rcu")), Function(line) line.StartsWith("ClimateStation = ") AndAlso line.EndsWith(newCli))
     End Sub
 
     <Fact>

@@ -18,10 +18,13 @@ Friend Module TestSupport
         Return main
     End Function
 
-    ''' <summary>A fresh copy of a sample scenario folder under tests/data, at a POSIX path.</summary>
+    ''' <summary>
+    ''' A fresh copy of a sample scenario folder under tests/data, at a POSIX path with capital
+    ''' letters, as a user's folders have: the saves must keep the path's case.
+    ''' </summary>
     Public Function CopyScenario(ByVal name As String) As String
         Dim source As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data", name)
-        Dim target As String = Path.Combine(Path.GetTempPath(), "statecui-tests", name & "-" & Guid.NewGuid().ToString("N"))
+        Dim target As String = Path.Combine(Path.GetTempPath(), "StateCUI-Tests", name & "-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(target)
         For Each file As String In Directory.GetFiles(source)
             System.IO.File.Copy(file, Path.Combine(target, Path.GetFileName(file)))
