@@ -36,9 +36,8 @@ Partial Friend Class frmStrucControl
 
         Dim myPic As System.Windows.Forms.Panel
         ' Every tab panel gets the same bounds so they stack in one place, and bringing the selected
-        ' tab's panel to the front shows that tab (the strip keeps its tab when the form is shown
-        ' again). With y = 80 and height 250 the panels end at 330, inside
-        ' the 380 form height.
+        ' tab's panel to the front shows that tab. With y = 80 and height 250 the panels end at 330,
+        ' inside the 380 form height.
         For Rching = 0 To fraTab.Count - 1
             myPic = fraTab.Item(Rching)
             myPic.SetBounds(12, 80, 535, 250)

@@ -632,6 +632,7 @@ Partial Friend Class frmStrucControl
 
     Private Sub cmdDailyProcessingSwitch_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDailyProcessingSwitch.Click
         frmDailyProcessing.ShowDialog()
+        frmDailyProcessing.Dispose()
     End Sub
 
 End Class

@@ -113,11 +113,14 @@ Friend Class initfm
     End Sub
     Public Sub mnuModelControlOptions_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuModelControlOptions.Click
         ' iclim chooses the model control dialog: 0 gives the climate one, and any other value
-        ' gives the structure one.
+        ' gives the structure one. A closed modal form is only hidden, so it is disposed and the
+        ' next opening loads every option from the scenario open then.
         If iclim = 0 Then
             frmClimControl.ShowDialog()
+            frmClimControl.Dispose()
         Else
             frmStrucControl.ShowDialog()
+            frmStrucControl.Dispose()
         End If
     End Sub
 

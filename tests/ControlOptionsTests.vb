@@ -146,6 +146,41 @@ Public Class ControlOptionsTests
     End Sub
 
     <Fact>
+    Public Sub OptionsOpenedAgainForAnotherScenarioShowAndSaveThatScenariosChoices()
+        ' A ground water scenario's options are viewed, then another scenario's are saved.
+        Dim groundWater As String = CopyScenario("basin")
+        Dim ccu As String = Path.Combine(groundWater, "basin.ccu")
+        File.WriteAllLines(ccu, File.ReadAllLines(ccu).Select(Function(l) If(l.Contains("- isuply"), "4" & l.Substring(1), l)))
+        Dim folder As String = CopyScenario("basin")
+        Dim groundWaterShown As New List(Of Boolean)
+        Dim listed As Integer
+        Using watcher As New ModalWatcher
+            watcher.Dialogs("frmStrucControl") = Sub(f) groundWaterShown.Add(CType(f, frmStrucControl).optionGWYes.Checked)
+            OpenScenario(groundWater).mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+        End Using
+        Using watcher As New ModalWatcher
+            Dim main As initfm = OpenScenario(folder)
+            watcher.Dialogs("frmStrucControl") =
+                Sub(f)
+                    Dim form As frmStrucControl = CType(f, frmStrucControl)
+                    groundWaterShown.Add(form.optionGWYes.Checked)
+                    listed = form.FourWBCombo.Items.Count
+                    ' The save's own modal dialog takes a second watcher.
+                    Using inner As New ModalWatcher
+                        inner.Dialogs("frmScenSave") = Sub(d) d.Close()
+                        form.mnuSave_Click(Nothing, EventArgs.Empty)
+                        watcher.Messages.AddRange(inner.Messages)
+                    End Using
+                End Sub
+            main.mnuModelControlOptions_Click(Nothing, EventArgs.Empty)
+            Assert.Empty(watcher.Messages)
+        End Using
+        Assert.Equal({True, False}, groundWaterShown)
+        Assert.Equal(2, listed)
+        Assert.StartsWith("1 ", Records(Path.Combine(folder, "basin.ccu"))(7))
+    End Sub
+
+    <Fact>
     Public Sub OptionsNeedingAMissingFileAreRefused()
         ' Water rights need a rights file (*.ddr), which the sample does not list.
         Dim folder As String = CopyScenario("basin")
