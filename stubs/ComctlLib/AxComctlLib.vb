@@ -92,6 +92,16 @@ Namespace AxComctlLib
             RaiseEvent ColumnClick(Me, New ListViewEvents_ColumnClickEvent(New ComctlLib.ColumnHeader(e.Column + 1)))
         End Sub
 
+        ' Under Mono a list whose items were added while it was hidden loses its header; the
+        ' Common Controls list keeps it, so a report view refreshes when it comes into view.
+        Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible AndAlso MyBase.View = System.Windows.Forms.View.Details Then
+                BeginUpdate()
+                EndUpdate()
+            End If
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
