@@ -179,6 +179,16 @@ Public Class ReportGeneratorTests
                 Assert.Equal(Iwr(2, 2001, 1), CSng(Val(.get_TextMatrix(4, 1))))
                 Assert.Equal(Iwr(2, 2002, 3), CSng(Val(.get_TextMatrix(18, 1))))
             End With
+
+            ' The table's Graph names its series by the row's structure ID.
+            Using watcher As New ModalWatcher
+                table.GraphButton.PerformClick()
+                Assert.Empty(watcher.Messages)
+            End Using
+            Dim excel As Form = Application.OpenForms.Cast(Of Form)().Last(Function(f) f.GetType().Name = "WorkbookWindow")
+            Dim graph As TabPage = DirectCast(excel.Controls(0), TabControl).TabPages.Cast(Of TabPage)().First(Function(p) p.Text = "Graph")
+            Assert.EndsWith("Legend: 0100502", graph.Controls.OfType(Of Label)().Single().Text)
+            excel.Close()
         Finally
             CloseAll(generator)
         End Try

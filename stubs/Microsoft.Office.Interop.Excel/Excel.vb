@@ -7,6 +7,7 @@
 '   series|<sheet>|<x range>|<y range>[|<name cell>]   a series of the last chart linked to cells
 '   title|<sheet>|<cell>, categorytitle|<sheet>|<cell>, valuetitle|<sheet>|<cell>
 '                                          the last chart's title or axis title linked to a cell
+'   valuetitletext|<text>                  the last chart's value-axis title, typed in the template
 ' Sheets come in the order listed, and the first is the active one; a linked sheet must be listed
 ' before the line that names it. Lines starting with ' are comments. Making the application visible
 ' shows what it holds.
@@ -115,6 +116,8 @@ Namespace Microsoft.Office.Interop.Excel
                         chart.Axes(XlAxisType.xlCategory).AxisTitle.Link = book.Worksheets(f(1).Trim()).Range(f(2).Trim())
                     Case "valuetitle"
                         chart.Axes(XlAxisType.xlValue).AxisTitle.Link = book.Worksheets(f(1).Trim()).Range(f(2).Trim())
+                    Case "valuetitletext"
+                        chart.Axes(XlAxisType.xlValue).AxisTitle.Text = f(1).Trim()
                     Case Else
                         Throw New InvalidDataException("Template " & path & " has a line that is not understood: " & line)
                 End Select
