@@ -43,6 +43,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton1
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                XLApp.Quit()
                 Exit Sub
             End If
         Else
@@ -110,6 +111,7 @@ Partial Module ExcelCharting
             If MSFlexGridtoChart.TextMatrix(0, j) <> "" Then
                 SeriesUsed = SeriesUsed + 1
                 For i = 1 To MSFlexGridtoChart.Rows - 2
+                    DataToChart(i - 1, 0) = 0
                     DataToChart(i - 1, 0) = CSng(MSFlexGridtoChart.TextMatrix(i, j))
                 Next i
                 With XLDataWSht
