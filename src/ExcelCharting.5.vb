@@ -53,6 +53,7 @@ Partial Module ExcelCharting
 				MyMsgBoxStyle = MsgBoxStyle.OKOnly + MsgBoxStyle.Critical
 				MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
 				MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+				AppExcel.Quit()
 				Exit Sub
 			End If
 		Else
@@ -104,6 +105,7 @@ Partial Module ExcelCharting
 			If MSFlexGridtoChart.TextMatrix(0, iColLoop) <> "" Then
 				iNumberOfSeries = iNumberOfSeries + 1
 				For iRowLoop = 1 To MSFlexGridtoChart.Rows - 1
+					ListDataStringArray(iRowLoop - 1, 0) = 0
 					ListDataStringArray(iRowLoop - 1, 0) = CSng(MSFlexGridtoChart.TextMatrix(CInt(CDbl(iRowLoop)), iColLoop))
 				Next iRowLoop
 				
@@ -131,7 +133,7 @@ Partial Module ExcelCharting
 				' The template chart may have fewer series than needed, so series are added as
 				' required. Series beyond iNumberOfSeries stay as the template has them.
 				If iColLoop > .SeriesCollection.Count Then
-					.SeriesCollection.Add()
+					.SeriesCollection.NewSeries()
 				Else
 				End If
 				' Every series shares the dates in column A as its X values.
@@ -190,6 +192,7 @@ Partial Module ExcelCharting
 				MyMsgBoxStyle = MsgBoxStyle.OKOnly + MsgBoxStyle.Critical
 				MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
 				MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+				AppExcel.Quit()
 				Exit Sub
 			End If
 		Else
@@ -235,6 +238,7 @@ Partial Module ExcelCharting
 			' skipped.
 			For iRowLoop = 1 To CShort(DataGridViewtoChart.Rows.Count)
 				'UPGRADE_WARNING: Lower bound of collection DataGridViewtoChart().Rows has changed from 1 to 0. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="0F1C9BE2-6870-48FF-B235-D7D82D895B83"'
+				ListDataStringArray(iRowLoop - 1, 0) = 0
 				ListDataStringArray(iRowLoop - 1, 0) = CSng(DataGridViewtoChart.Item(iColLoop, iRowLoop - 1).Value)
 			Next iRowLoop
 			
@@ -257,7 +261,7 @@ Partial Module ExcelCharting
 			'UPGRADE_WARNING: Lower bound of collection DataGridViewtoChart.Columns has changed from 1 to 0. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="0F1C9BE2-6870-48FF-B235-D7D82D895B83"'
 			For iColLoop = 1 To CShort(DataGridViewtoChart.Columns.Count - 1)
 				If iColLoop > .SeriesCollection.Count Then
-					.SeriesCollection.Add()
+					.SeriesCollection.NewSeries()
 				Else
 				End If
 				.SeriesCollection(iColLoop).XValues = ExcelSheet.Range(ExcelSheet.Cells(3, 1), ExcelSheet.Cells(DataGridViewtoChart.Rows.Count + 2, 1)).Value

@@ -64,6 +64,12 @@ Namespace Microsoft.Office.Interop.Excel
             _window.Show()
             _window.Activate()
         End Sub
+
+        ''' <summary>Closes the workbooks and the window.</summary>
+        Public Sub Quit()
+            _workbooks.Items.Clear()
+            If _window IsNot Nothing Then _window.Close()
+        End Sub
     End Class
 
     ''' <summary>Excel's global object; its Application is started when first asked for.</summary>
@@ -102,11 +108,11 @@ Namespace Microsoft.Office.Interop.Excel
                         chart = New Chart(book, f(1).Trim())
                         book.AddSheet(chart, book.Charts)
                         For i As Integer = 1 To CInt(f(2))
-                            chart.Series.Add()
+                            chart.Series.NewSeries()
                         Next
                     Case "series"
                         Dim sheet As Worksheet = book.Worksheets(f(1).Trim())
-                        Dim s As Series = chart.Series.Add()
+                        Dim s As Series = chart.Series.NewSeries()
                         s.XValues = sheet.Range(f(2).Trim())
                         s.Values = sheet.Range(f(3).Trim())
                         If f.Length > 4 Then s.Name = sheet.Range(f(4).Trim())
@@ -446,10 +452,16 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ''' <summary>A new series, holding the values of Source when a range or values are given.</summary>
-        Public Function Add(Optional Source As Object = Nothing) As Series
-            Dim s As New Series(Me)
+        ''' <summary>A new series holding the values of Source, a range or values.</summary>
+        Public Function Add(Source As Object) As Series
+            Dim s As Series = NewSeries()
             s.Values = Source
+            Return s
+        End Function
+
+        ''' <summary>A new empty series.</summary>
+        Public Function NewSeries() As Series
+            Dim s As New Series(Me)
             Items.Add(s)
             Return s
         End Function
