@@ -52,6 +52,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                ExcelApp.Quit()
                 Exit Sub
             End If
         Else
@@ -203,6 +204,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                ExcelApp.Quit()
                 Exit Sub
             End If
         Else
