@@ -47,6 +47,8 @@ Partial Module ExcelCharting
 				MyMsgBoxStyle = MsgBoxStyle.Critical
 				MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
 				MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+				oExcel.Quit()
+				oExcel = Nothing
 				Exit Sub
 			End If
 		Else
