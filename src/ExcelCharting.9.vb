@@ -45,6 +45,7 @@ Partial Module ExcelCharting
                     MyMsgBoxStyle = CType(MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, MsgBoxStyle)
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    xlApp.Quit()
                     Exit Sub
                 End If
             End If
