@@ -50,6 +50,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                XLApp.Quit()
                 Exit Sub
             End If
         Else
@@ -162,6 +163,7 @@ Partial Module ExcelCharting
                 MyMsgBoxStyle = MsgBoxStyle.Critical
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                XLApp.Quit()
                 Exit Sub
             End If
         Else
