@@ -647,6 +647,7 @@ Partial Module PublicFunctions
         CompleteStateCUFileName(myFileName)
         ' Opening the writer creates the file, or overwrites it if it already exists.
         Dim myStreamWriter As New StreamWriter(myFileName)
+        Try
 
         Dim n_values As Short 'number of values for a crop
 
@@ -834,7 +835,9 @@ Partial Module PublicFunctions
 
         ' Closing flushes the buffered output; records are not certain to be on disk before
         ' this.
-        myStreamWriter.Close()
+        Finally
+            myStreamWriter.Close()
+        End Try
 
     End Sub
 End Module
