@@ -29,6 +29,7 @@ Partial Module PublicFunctions
 
         ' This StreamWriter constructor replaces any existing file at the path.
         Dim f As New StreamWriter(myFileName)
+        Try
 
         f.WriteLine(myCommentRecord)
 
@@ -175,7 +176,9 @@ Partial Module PublicFunctions
 
         Next
 
-        f.Close()
+        Finally
+            f.Close()
+        End Try
 
 
     End Sub
@@ -202,6 +205,7 @@ Partial Module PublicFunctions
         Call CompleteStateCUFileName(myFileName)
 
         Dim f As New StreamWriter(myFileName)
+        Try
 
         f.WriteLine(myCommentRecord)
         '-----------------------------------------------------------------
@@ -275,7 +279,7 @@ Partial Module PublicFunctions
         Dim index As Short, yearvalue As Short, monthvalue As Short
 
         For Each tempDataRow In StateCUTargetDataSet.Tables("structures_diversions").Rows
-            index = 1
+            index = -1
             For i = 0 To ndiv - 1
                 ' Matching by wdid assumes column 0 holds the wdid.
                 If unique_wdids(i) = tempDataRow(0).ToString Then index = i
@@ -285,7 +289,7 @@ Partial Module PublicFunctions
             ' year outside ddhminyr to ddhmaxyr raises an index error.
             yearvalue = CShort(tempDataRow(1) - Dimensions.ddhminyr)
             monthvalue = CShort(tempDataRow(2) - 1)
-            divvalues(index, yearvalue, monthvalue) = CSng(tempDataRow(3))
+            If index >= 0 Then divvalues(index, yearvalue, monthvalue) = CSng(tempDataRow(3))
         Next
 
         maxdivs = 0
@@ -376,7 +380,9 @@ Partial Module PublicFunctions
 
         Next
 
-        f.Close()
+        Finally
+            f.Close()
+        End Try
 
 
     End Sub
@@ -400,6 +406,7 @@ Partial Module PublicFunctions
         Call CompleteStateCUFileName(myFileName)
 
         Dim f As New StreamWriter(myFileName)
+        Try
 
         f.WriteLine(myCommentRecord)
         '-----------------------------------------------------------------
@@ -472,7 +479,7 @@ Partial Module PublicFunctions
         Dim index As Short, yearvalue As Short, monthvalue As Short
 
         For Each tempDataRow In StateCUTargetDataSet.Tables("structures_pumping").Rows
-            index = 1
+            index = -1
 
             For k = 0 To npmp - 1
                 If unique_wdids(k) = tempDataRow(0).ToString Then index = k
@@ -482,7 +489,7 @@ Partial Module PublicFunctions
             ' the value.
             yearvalue = CShort(tempDataRow(1) - Dimensions.pvhminyr)
             monthvalue = CShort(tempDataRow(2) - 1)
-            pmpvalues(index, yearvalue, monthvalue) = CSng(tempDataRow(3))
+            If index >= 0 Then pmpvalues(index, yearvalue, monthvalue) = CSng(tempDataRow(3))
         Next
 
         '--------------------------------------------------------------
@@ -526,7 +533,9 @@ Partial Module PublicFunctions
         Next
 
 
-        f.Close()
+        Finally
+            f.Close()
+        End Try
 
 
     End Sub
@@ -550,6 +559,7 @@ Partial Module PublicFunctions
         Call CompleteStateCUFileName(myFileName)
 
         Dim f As New StreamWriter(myFileName)
+        Try
 
         f.WriteLine(myCommentRecord)
         '-----------------------------------------------------------------
@@ -629,7 +639,7 @@ Partial Module PublicFunctions
         Dim dayvalue As Short
 
         For Each tempDataRow In StateCUTargetDataSet.Tables("stations_daily_tmx").Rows
-            index = 1
+            index = -1
 
             For k = 0 To nids - 1
                 If usedids(k) = tempDataRow(0).ToString Then index = k
@@ -641,7 +651,7 @@ Partial Module PublicFunctions
 
             ' Columns are read by position: 0 is id, 1 is year, 2 is month and 3 is day, with the
             ' value in column 4. Day 31 maps to slot 30.
-            tmaxvalues(index, yearvalue - Dimensions.tmxminyr, monthvalue - 1, dayvalue - 1) = CSng(tempDataRow(4))
+            If index >= 0 Then tmaxvalues(index, yearvalue - Dimensions.tmxminyr, monthvalue - 1, dayvalue - 1) = CSng(tempDataRow(4))
         Next
 
         '--------------------------------------------------------------------------------
@@ -736,7 +746,9 @@ Partial Module PublicFunctions
 
         Next
 
-        f.Close()
+        Finally
+            f.Close()
+        End Try
 
 
     End Sub
