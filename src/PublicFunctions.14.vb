@@ -17,7 +17,7 @@ Partial Module PublicFunctions
     Public Sub CreateTMNFileFromTargetDataset(myFileName As String, myCommentRecord As String)
         CompleteStateCUFileName(myFileName)
         ' StreamWriter replaces any existing file of this name.
-        Dim myStreamWriter As New StreamWriter(myFileName)
+        Using myStreamWriter As New StreamWriter(myFileName)
         myStreamWriter.WriteLine(myCommentRecord)
 
         'write comment records and copy records
@@ -68,7 +68,7 @@ Partial Module PublicFunctions
         Next
         For Each myDataRow As DataRow In StateCUTargetDataSet.Tables("stations_daily_tmn").Rows
             Dim loc_num As Int16
-            loc_num = 1
+            loc_num = -1
             For locictr As Int16 = 0 To numstatns - 1
                 If stations(locictr) = myDataRow(0).ToString Then
                     loc_num = locictr
@@ -85,7 +85,7 @@ Partial Module PublicFunctions
             ' A row whose year lies outside tmnminyr..tmnmaxyr, or whose month or day falls
             ' outside 1-12 or 1-31, is out of range here and raises an exception. A later row for
             ' the same station and date overwrites an earlier one.
-            MonthlyClearValuesArray(loc_num, myyear - tmnminyr, mymonth - 1, myday - 1) = myDataRow(4)
+            If loc_num >= 0 Then MonthlyClearValuesArray(loc_num, myyear - tmnminyr, mymonth - 1, myday - 1) = myDataRow(4)
         Next
 
         For year_index As Int16 = 0 To tmnmaxyr - tmnminyr
@@ -190,6 +190,7 @@ Partial Module PublicFunctions
             Next
         Next
         myStreamWriter.Close()
+        End Using
     End Sub
 #End Region
 #Region "PDY file creation by copy/calculate copy file info and data"
@@ -202,7 +203,7 @@ Partial Module PublicFunctions
     ''' <remarks></remarks>
     Public Sub CreatePDYFileFromTargetDataset(myFileName As String, myCommentRecord As String)
         CompleteStateCUFileName(myFileName)
-        Dim myStreamWriter As New StreamWriter(myFileName)
+        Using myStreamWriter As New StreamWriter(myFileName)
         myStreamWriter.WriteLine(myCommentRecord)
 
         'write comment records and copy records
@@ -252,7 +253,7 @@ Partial Module PublicFunctions
         '   then fill storage location with the DataRows from dataset
         For Each myDataRow As DataRow In StateCUTargetDataSet.Tables("stations_daily_pdy").Rows
             Dim loc_num As Int16
-            loc_num = 1
+            loc_num = -1
             For locictr As Int16 = 0 To numstatns - 1
                 If stations(locictr) = myDataRow(0).ToString Then
                     loc_num = locictr
@@ -265,7 +266,7 @@ Partial Module PublicFunctions
             myday = myDataRow(3)
             ' The row's year must lie within pdyminyr..pdymaxyr and its month and day within 1-12
             ' and 1-31, or this index is out of range.
-            MonthlyClearValuesArray(loc_num, myyear - pdyminyr, mymonth - 1, myday - 1) = myDataRow(4)
+            If loc_num >= 0 Then MonthlyClearValuesArray(loc_num, myyear - pdyminyr, mymonth - 1, myday - 1) = myDataRow(4)
         Next
 
         '   then write out to file
@@ -360,6 +361,7 @@ Partial Module PublicFunctions
             Next
         Next
         myStreamWriter.Close()
+        End Using
     End Sub
 #End Region
 #Region "WND file creation by copy/calculate copy file info and data"
@@ -372,7 +374,7 @@ Partial Module PublicFunctions
     ''' <remarks></remarks>
     Public Sub CreateWNDFileFromTargetDataset(myFileName As String, myCommentRecord As String)
         CompleteStateCUFileName(myFileName)
-        Dim myStreamWriter As New StreamWriter(myFileName)
+        Using myStreamWriter As New StreamWriter(myFileName)
         myStreamWriter.WriteLine(myCommentRecord)
 
         'write comment records and copy records
@@ -418,7 +420,7 @@ Partial Module PublicFunctions
         Next
         For Each myDataRow As DataRow In StateCUTargetDataSet.Tables("stations_daily_wnd").Rows
             Dim loc_num As Int16
-            loc_num = 1
+            loc_num = -1
             For locictr As Int16 = 0 To numstatns - 1
                 If stations(locictr) = myDataRow(0).ToString Then
                     loc_num = locictr
@@ -431,7 +433,7 @@ Partial Module PublicFunctions
             myday = myDataRow(3)
             ' The row's year must lie within wndminyr..wndmaxyr, or this index is out of range.
             ' Columns are read by position as id, year, month, day, value.
-            MonthlyClearValuesArray(loc_num, myyear - wndminyr, mymonth - 1, myday - 1) = myDataRow(4)
+            If loc_num >= 0 Then MonthlyClearValuesArray(loc_num, myyear - wndminyr, mymonth - 1, myday - 1) = myDataRow(4)
         Next
 
         For year_index As Int16 = 0 To wndmaxyr - wndminyr
@@ -524,6 +526,7 @@ Partial Module PublicFunctions
             Next
         Next
         myStreamWriter.Close()
+        End Using
     End Sub
 #End Region
 End Module
