@@ -24,6 +24,7 @@ Partial Module PublicFunctions
 
         Dim fo_file As StreamWriter
         fo_file = New StreamWriter(myFileName)
+        Try
 
         Dim IntData() As String
 
@@ -123,7 +124,9 @@ Partial Module PublicFunctions
             Next
 
         Next
-        fo_file.Close()
+        Finally
+            fo_file.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -138,6 +141,7 @@ Partial Module PublicFunctions
 
         Dim fo_file As StreamWriter
         fo_file = New StreamWriter(myFileName)
+        Try
 
         Dim IntData() As String
 
@@ -241,7 +245,9 @@ Partial Module PublicFunctions
             Next
 
         Next
-        fo_file.Close()
+        Finally
+            fo_file.Close()
+        End Try
     End Sub
 
     ''' <summary>
