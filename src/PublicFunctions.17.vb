@@ -401,6 +401,7 @@ Partial Module PublicFunctions
             backup_filename = filename & ".backup"
             ' Passing True replaces any earlier backup, so only the most recent copy is kept.
             My.Computer.FileSystem.CopyFile(filename, backup_filename, True)
+            file_backup = True
         Else
             'the file doesn't exist
         End If
