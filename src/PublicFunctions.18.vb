@@ -20,7 +20,7 @@ Partial Module PublicFunctions
         Dim i As Integer
 
         'Open the file for output
-        Dim myStreamWriter As System.IO.StreamWriter = New System.IO.StreamWriter(myFileName)
+        Using myStreamWriter As System.IO.StreamWriter = New System.IO.StreamWriter(myFileName)
 
         Dim myStructuresEfficienciesTable, _
             myStructuresIrrigationMethodTable, _
@@ -182,6 +182,7 @@ Partial Module PublicFunctions
 
         'Close the file
         myStreamWriter.Close()
+        End Using
 
     End Sub
 
@@ -191,7 +192,7 @@ Partial Module PublicFunctions
     ''' </summary>
     Sub CreateCCUFileFromTargetDataset(ByVal myFileName As String)
 
-        Dim myStreamWriter As System.IO.StreamWriter = New System.IO.StreamWriter(myFileName)
+        Using myStreamWriter As System.IO.StreamWriter = New System.IO.StreamWriter(myFileName)
         ' The header records the creation time and the current Windows user.
         Dim myComment As String = "# Created by the StateCU Wizard on: " & Date.Now & " by user: " & My.User.Name
 
@@ -256,6 +257,7 @@ Partial Module PublicFunctions
         End If
 
         myStreamWriter.Close()
+        End Using
 
     End Sub
 
