@@ -523,7 +523,7 @@ Partial Module PublicFunctions
         BuiltColumnsCollection.Add("diversion", GetType(Single))
         BuiltColumnsCollection = Nothing
         ReDim PrimaryKeyArray5(4)
-        PrimaryKeyArray5(0) = BuiltDataTable.Columns("id")
+        PrimaryKeyArray5(0) = BuiltDataTable.Columns("wdid")
         PrimaryKeyArray5(1) = BuiltDataTable.Columns("year")
         PrimaryKeyArray5(2) = BuiltDataTable.Columns("month")
         PrimaryKeyArray5(3) = BuiltDataTable.Columns("day")
