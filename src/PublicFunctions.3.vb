@@ -22,7 +22,7 @@ Partial Module PublicFunctions
         rw.Add(New Object() {"Conveyance Efficiency", "CONV EFF"})
         rw.Add(New Object() {"Conveyance Loss", "CONV LOSS"})
         rw.Add(New Object() {"Crop CU from Soil", "SM CU"})
-        rw.Add(New Object() {"Crop CU from SW", "SM CU"})
+        rw.Add(New Object() {"Crop CU from SW", "SW CU"})
         rw.Add(New Object() {"CU Shortage", "CU SHORT"})
         rw.Add(New Object() {"Effective Precip", "EFF PRC"})
         rw.Add(New Object() {"Farm Headgate Delivery", "SW"})
@@ -33,9 +33,9 @@ Partial Module PublicFunctions
         rw.Add(New Object() {"Potential Crop ET", "POT ET"})
         rw.Add(New Object() {"Replacement Requirement", "RPL REQ"})
         rw.Add(New Object() {"River Diversion", "RIV DIV"})
-        rw.Add(New Object() {"River Diversion_Senior", "RIV DIV JR"})
-        rw.Add(New Object() {"River Diversion_Junior", "RIV DIV OTH"})
-        rw.Add(New Object() {"River Diversion_Other", "RIV DIV SR"})
+        rw.Add(New Object() {"River Diversion_Senior", "RIV DIV SR"})
+        rw.Add(New Object() {"River Diversion_Junior", "RIV DIV JR"})
+        rw.Add(New Object() {"River Diversion_Other", "RIV DIV OTH"})
         rw.Add(New Object() {"River Diversion_Total", "RIV DIV TOT"})
         rw.Add(New Object() {"Supply_Tail Water_Drains", "DRAIN SUP"})
         rw.Add(New Object() {"SW_Non_Consumed", "SW NONCON"})
@@ -247,6 +247,7 @@ Partial Module PublicFunctions
         Next i
 
         With MyComboBoxTarget
+            .DataSource = Nothing
             .Items.Clear()
             .DataSource = dt
             .DisplayMember = "DisplayString"
@@ -686,10 +687,14 @@ Partial Module PublicFunctions
     Public Function intLoadDefaultParcelRecord() As Integer
         Dim dr As DataRow
 
-        ' Only these two target tables are cleared. The crop, station weight, efficiency and
-        ' irrigation method rows below are appended to whatever those tables already hold.
+        ' The target tables are cleared first, so the structure, crop, station weight, efficiency
+        ' and irrigation method rows below replace whatever those tables held.
         StateCUTargetDataSet.Tables("structures").Clear()
         StateCUTargetDataSet.Tables("climate_stations").Clear()
+        StateCUTargetDataSet.Tables("structures_to_crops").Clear()
+        StateCUTargetDataSet.Tables("structures_to_climate_stations").Clear()
+        StateCUTargetDataSet.Tables("structures_efficiency").Clear()
+        StateCUTargetDataSet.Tables("structures_irrigation_method").Clear()
 
         dr = StateCUTargetDataSet.Tables("structures").NewRow
         dr.Item("structure_index") = 1
