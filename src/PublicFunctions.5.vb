@@ -34,10 +34,11 @@ Partial Module PublicFunctions
                     ' stream.
                     MyString = CSVDataObject.GetData(DataFormats.CommaSeparatedValue)
                 Catch ex As Exception
-                    ' StreamReader built from a stream alone decodes as UTF-8 unless the stream
-                    ' starts with a byte order mark.
-                    Dim MyReader As IO.StreamReader = New IO.StreamReader(CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), IO.Stream))
-                    MyString = MyReader.ReadToEnd()
+                    ' The stream is decoded in the system ANSI code page unless it starts with a
+                    ' byte order mark.
+                    Using MyReader As IO.StreamReader = New IO.StreamReader(CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), IO.Stream), System.Text.Encoding.Default)
+                        MyString = MyReader.ReadToEnd()
+                    End Using
                     bRetrievedAsStream = True
                 End Try
 
@@ -45,6 +46,10 @@ Partial Module PublicFunctions
                 ' RemoveEmptyEntries drops blank lines. Example: "1,2" CRLF CRLF "3,4" CRLF gives
                 ' two entries, and the later line indexes count only non-empty lines.
                 Dim MyLines() As String = MyString.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                If MyLines.Length = 0 Then
+                    MsgBox("Warning: Could not paste data - invalid clipboard source object.")
+                    Exit Function
+                End If
                     Dim LinesInSource As Integer
                     ' In the stream case the last split entry is never pasted. Example: three
                     ' non-empty entries give LinesInSource = 2, so only MyLines(0) and MyLines(1)
@@ -55,8 +60,8 @@ Partial Module PublicFunctions
                     Else
                         LinesInSource = MyLines.Length
                     End If
-                    ' MyLines(0) is read without a check, so at least one non-empty line is
-                    ' required. Values are split on every comma with no quote handling: "a,b" in
+                    ' MyLines(0) is read after the empty case is refused above, so at least one
+                    ' non-empty line is required. Values are split on every comma with no quote handling: "a,b" in
                     ' quotes still becomes two values.
                     Dim FirstLineArray() As String = MyLines(0).Split(",".ToCharArray())
                     ' Only the first line's width sets the source shape. Later lines are not
@@ -336,12 +341,17 @@ Partial Module PublicFunctions
                 Try
                     MyString = CSVDataObject.GetData(DataFormats.CommaSeparatedValue)
                 Catch ex As Exception
-                    Dim MyReader As IO.StreamReader = New IO.StreamReader(CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), IO.Stream))
-                    MyString = MyReader.ReadToEnd()
+                    Using MyReader As IO.StreamReader = New IO.StreamReader(CType(CSVDataObject.GetData(DataFormats.CommaSeparatedValue), IO.Stream), System.Text.Encoding.Default)
+                        MyString = MyReader.ReadToEnd()
+                    End Using
                     bRetrievedAsStream = True
                 End Try
 
                 Dim MyLines() As String = MyString.Split(New String() {vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+                If MyLines.Length = 0 Then
+                    MsgBox("Warning: Could not paste data - invalid clipboard source object.")
+                    Exit Function
+                End If
                 Dim LinesInSource As Integer
                 If (bRetrievedAsStream) Then     ' See note above why we retrieve nonSystemStrings as a stream
                     ' we get the lines in source, minus one, because the last vbcrlf in stream is ignored, and should not mean a new empty line to be pasted
