@@ -606,8 +606,9 @@ Partial Module PublicFunctions
                                             CSVRowTextArray = CSVtxtArray(index3).Split(New Char() {CChar(",")})
                                             '   Loop through all columns of the CSV reader
                                             For index4 As Integer = 0 To CSVRowTextArray.Length - 1 ' Columns
-                                                If Integer.TryParse(CSVRowTextArray(index4), sngTmp) Then ' Check for numeric
-                                                    Select Case sngTmp
+                                                Dim intTmp As Integer
+                                                If Integer.TryParse(CSVRowTextArray(index4), intTmp) Then ' Check for numeric
+                                                    Select Case intTmp
                                                         Case minimum_value To maximum_value
                                                             ' Columns past the right edge and rows past the
                                                             ' bottom are dropped without a message, and they are
@@ -616,7 +617,7 @@ Partial Module PublicFunctions
                                                                 '   Make sure grid column is valid, i.e., don't paste past right edge of grid
                                                                 intTmpColInt = intUpperLeftGridColInt + index4
                                                                 If Not (MyDataGridView.Item(intTmpColInt, intTmpRowInt).ReadOnly) Then
-                                                                    MyDataGridView.Item(intTmpColInt, intTmpRowInt).Value = System.Convert.ChangeType(CType(sngTmp, Single), CType(MyDataGridView.Item(intTmpColInt, intTmpRowInt).ValueType, Type))
+                                                                    MyDataGridView.Item(intTmpColInt, intTmpRowInt).Value = System.Convert.ChangeType(intTmp, CType(MyDataGridView.Item(intTmpColInt, intTmpRowInt).ValueType, Type))
                                                                     intReturnCode = intReturnCode + 1
                                                                 End If
                                                             Else
