@@ -291,7 +291,7 @@ Partial Module PublicFunctions
         myStateCUBusinessObject.HbAuthenticationHeaderValue = myAuthHeaderObject
 
         Dim myCropArray() As us.co.state.zalmenex.www.CropCCH = myStateCUBusinessObject.GetCropsAll()
-        Dim sw As New StreamWriter(myFileName)
+        Using sw As New StreamWriter(myFileName)
         ' The header lines start with "#" so they stay apart from the crop records below.
         sw.WriteLine("# Created by the StateCU Wizard on: " & DateTime.Now & " by user: " & My.User.Name)
         sw.WriteLine("# (called HydroBase web service GetCropsAll() ")
@@ -366,6 +366,7 @@ Partial Module PublicFunctions
         Next
 
         sw.Close()
+        End Using
 
     End Sub
 
@@ -418,7 +419,7 @@ Partial Module PublicFunctions
     Public Sub CreateCLIFileFromTargetDataset(ByVal myFileName As String)
 
         Dim a As Integer
-        Dim sw As New StreamWriter(myFileName)
+        Using sw As New StreamWriter(myFileName)
 
         sw.WriteLine("# Created by the StateCU Wizard on: " & DateTime.Now & " by user: " & My.User.Name)
         ' There is one "# note" line for each table_list entry named climate_stations, written
@@ -466,6 +467,7 @@ Partial Module PublicFunctions
             End With
         Next
         sw.Close()
+        End Using
     End Sub
 
 End Module
