@@ -5,7 +5,7 @@ Partial Module PublicFunctions
     Public Sub CreateSTRFileFromTargetDataset(ByVal myFileName As String)
 
         Dim i As Integer
-        Dim sw As New StreamWriter(myFileName)
+        Using sw As New StreamWriter(myFileName)
         Dim myRow As DataRow
 
         'write the file header
@@ -97,6 +97,7 @@ Partial Module PublicFunctions
             End With
         Next
         sw.Close()
+        End Using
 
 
     End Sub
