@@ -8,8 +8,8 @@ Friend Class TabularReportForm
     End Sub
 
     ''' <summary>
-    ''' Writes each data row of the grid as tab-separated text; any runtime error ends the sub
-    ''' silently at L2.
+    ''' Writes each data row of the grid as tab-separated text; any runtime error closes the file
+    ''' and is reported at L2.
     ''' </summary>
     Private Sub ExportButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExportButton.Click
         ' Save data in the grid to a text file
@@ -65,7 +65,7 @@ Friend Class TabularReportForm
                             ' Each value is right-aligned in nine characters, and Val turns
                             ' non-numeric text into 0. For example, "12.5" formats as "12.50" (5
                             ' characters) and gets 4 leading spaces.
-                            buffer = buffer & Space(9 - Len(VB6.Format(Val(.TextMatrix(r, c)), "######0.00"))) & VB6.Format(Val(.TextMatrix(r, c)), "######0.00") & vbTab
+                            buffer = buffer & Space(Math.Max(0, 9 - Len(VB6.Format(Val(.TextMatrix(r, c)), "######0.00")))) & VB6.Format(Val(.TextMatrix(r, c)), "######0.00") & vbTab
                         Next c
 
                         ' Write the data to the output file
@@ -78,11 +78,14 @@ Friend Class TabularReportForm
 
         ' Close the output file so it can be opened with notepad.
         FileClose(ofs)
+        Exit Sub
 
 
-' Errors raised after On Error, including from the dialog or file calls, land here with no
-' message.
+' Errors raised after On Error, including from the dialog or file calls, land here; the file
+' is closed and the error is shown.
 L2: 
+        MsgBox("Export failed: " & Err.Description, MsgBoxStyle.Exclamation)
+        If ofs <> 0 Then FileClose(ofs)
     End Sub
 
     Private Sub TabularReportForm_Resize(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Resize
