@@ -53,6 +53,7 @@ Public Class TemperatureDataPreviewForm
 
         'active the cursor
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         'enable the data grid
         Me.DataGridView1.Enabled = True
@@ -107,8 +108,10 @@ Public Class TemperatureDataPreviewForm
             End If
         End With
 
-        'restore the cursor
-        Me.Cursor = Cursors.Default
+        Finally
+            'restore the cursor
+            Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
