@@ -15,7 +15,7 @@ Public Class WizardChooseCropForm
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Dim DataRow As DataRow
         Dim crop_count As Short = 0
-        Dim crop_acres_total As Single = 0
+        Dim crop_acres_total As Decimal = 0
 
         ' The grid row still in edit is committed, so the file writers' Select("select_crop") sees it too.
         CropListDataGridView.EndEdit()
@@ -30,7 +30,7 @@ Public Class WizardChooseCropForm
                 If DataRow.Item("crop_acres") Is DBNull.Value Then
                     DataRow.Item("crop_acres") = 0.0
                 End If
-                crop_acres_total = crop_acres_total + DataRow.Item("crop_acres")
+                crop_acres_total = crop_acres_total + CDec(DataRow.Item("crop_acres"))
             End If
         Next
 
@@ -238,12 +238,14 @@ Public Class WizardChooseCropForm
                 For ii = 0 To MyArray.Length - 1
                     ' A converted name that matches no row in the grid is ignored.
                     officialName = PublicFunctions.ConvertCropNameToOfficalName(MyArray(ii).landUse)
+                    Dim wheat_added As Boolean = False
                     For Each Row In Me.CropListDataGridView.Rows
                         ' Fall and spring wheat are treated as one. A record of either adds its
-                        ' acres to every row named either wheat, so 40 acres of fall wheat gives
-                        ' both rows +40.
+                        ' acres to the first row named either wheat, so 40 acres of fall wheat
+                        ' gives that one row +40.
                         If officialName = "WHEAT_FALL.TR21" Or officialName = "WHEAT_SPRING.TR21" Then
-                            If Row.Cells("crop_name").Value = "WHEAT_FALL.TR21" Or Row.Cells("crop_name").Value = "WHEAT_SPRING.TR21" Then
+                            If (Row.Cells("crop_name").Value = "WHEAT_FALL.TR21" Or Row.Cells("crop_name").Value = "WHEAT_SPRING.TR21") And Not wheat_added Then
+                                wheat_added = True
                                 Row.Cells("select_crop").Value = True
                                 ' Acres are added onto the 0.0 that UpdateCropListTable starts
                                 ' each row with, so several records for one crop add up. For

@@ -189,11 +189,12 @@ Public Class WizardTests
         Dim temperature As String() = Fields(DataLine(named("tmp"), "2001 USC00053038"))
         Assert.Equal("-999.00", temperature(3))
         Assert.Equal("-999.00", temperature(14))
-        ' All seven crops of 2005, alfalfa (the grid's current row) included.
+        ' All six crops of 2005, alfalfa (the grid's current row) included; the fall wheat's acres
+        ' go to one wheat row only.
         Dim year As String() = Fields(DataLine(named("cds"), "2001 "))
-        Assert.Equal("7", year(3))
-        Assert.InRange(Val(year(2)), 22957.05, 22957.15)
-        Assert.Equal({"ALFALFA.TR21", "0.318", "7298.500"}, Fields(DataLine(named("cds"), "     ALFALFA")))
+        Assert.Equal("6", year(3))
+        Assert.InRange(Val(year(2)), 21892.75, 21892.85)
+        Assert.Equal({"ALFALFA.TR21", "0.333", "7298.500"}, Fields(DataLine(named("cds"), "     ALFALFA")))
         Assert.Contains(System.IO.File.ReadAllLines(named("ccu")), Function(line) line.StartsWith("2                      - imiss"))
         Assert.Contains("Diversion_Historic_Monthly = str.ddh", System.IO.File.ReadAllLines(named("rcu")))
 
