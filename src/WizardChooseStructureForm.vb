@@ -40,22 +40,22 @@ Public Class WizardChooseStructureForm
             ' wdid, name, region1, region2, elevation, latitude and longitude columns, as
             ' wizard_structure_list is. An empty wdid is stored as "Field1", and empty text cells
             ' are stored as "".
-            If StructureListDataGridView.SelectedRows(0).Cells("wdid").Value Is Nothing Then
+            If StructureListDataGridView.SelectedRows(0).Cells("wdid").Value Is Nothing OrElse IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("wdid").Value) Then
                 structuresrow("wdid") = "Field1"
             Else
                 structuresrow("wdid") = StructureListDataGridView.SelectedRows(0).Cells("wdid").Value
             End If
-            If StructureListDataGridView.SelectedRows(0).Cells("name").Value Is Nothing Then
+            If StructureListDataGridView.SelectedRows(0).Cells("name").Value Is Nothing OrElse IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("name").Value) Then
                 structuresrow("name") = ""
             Else
                 structuresrow("name") = StructureListDataGridView.SelectedRows(0).Cells("name").Value
             End If
-            If StructureListDataGridView.SelectedRows(0).Cells("region1").Value Is Nothing Then
+            If StructureListDataGridView.SelectedRows(0).Cells("region1").Value Is Nothing OrElse IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("region1").Value) Then
                 structuresrow("region1") = ""
             Else
                 structuresrow("region1") = StructureListDataGridView.SelectedRows(0).Cells("region1").Value
             End If
-            If StructureListDataGridView.SelectedRows(0).Cells("region2").Value Is Nothing Then
+            If StructureListDataGridView.SelectedRows(0).Cells("region2").Value Is Nothing OrElse IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("region2").Value) Then
                 structuresrow("region2") = ""
             Else
                 structuresrow("region2") = StructureListDataGridView.SelectedRows(0).Cells("region2").Value
@@ -63,7 +63,7 @@ Public Class WizardChooseStructureForm
             ' An empty cell and -999.0 both become 0.0, and any other value is copied unchanged.
             ' For example, elevation -999.0 is stored as 0.0 and 5280 is stored as 5280. The same
             ' rule applies to latitude and longitude.
-            If StructureListDataGridView.SelectedRows(0).Cells("elevation").Value = Nothing Then
+            If IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("elevation").Value) OrElse StructureListDataGridView.SelectedRows(0).Cells("elevation").Value = Nothing Then
                 structuresrow("elevation") = 0.0
             Else
                 If StructureListDataGridView.SelectedRows(0).Cells("elevation").Value = -999.0 Then
@@ -72,7 +72,7 @@ Public Class WizardChooseStructureForm
                     structuresrow("elevation") = StructureListDataGridView.SelectedRows(0).Cells("elevation").Value
                 End If
             End If
-            If StructureListDataGridView.SelectedRows(0).Cells("latitude").Value = Nothing Then
+            If IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("latitude").Value) OrElse StructureListDataGridView.SelectedRows(0).Cells("latitude").Value = Nothing Then
                 structuresrow("latitude") = 0.0
             Else
                 If StructureListDataGridView.SelectedRows(0).Cells("latitude").Value = -999.0 Then
@@ -81,7 +81,7 @@ Public Class WizardChooseStructureForm
                     structuresrow("latitude") = StructureListDataGridView.SelectedRows(0).Cells("latitude").Value
                 End If
             End If
-            If StructureListDataGridView.SelectedRows(0).Cells("longitude").Value = Nothing Then
+            If IsDBNull(StructureListDataGridView.SelectedRows(0).Cells("longitude").Value) OrElse StructureListDataGridView.SelectedRows(0).Cells("longitude").Value = Nothing Then
                 structuresrow("longitude") = 0.0
             Else
                 If StructureListDataGridView.SelectedRows(0).Cells("longitude").Value = -999.0 Then
