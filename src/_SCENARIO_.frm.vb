@@ -576,7 +576,7 @@ WinLoadErr:
             MsgBox("Analysis period start year must be within the available record years.", vbOKOnly)
         ElseIf CDbl(txtInpEndYr.Text) < intRecBegYr Or CDbl(txtInpEndYr.Text) > intRecEndYr Then
             MsgBox("Analysis period end year must be within the available record years.", vbOKOnly)
-        ElseIf txtInpBegYr.Text > txtInpEndYr.Text Then
+        ElseIf CDbl(txtInpBegYr.Text) > CDbl(txtInpEndYr.Text) Then
             MsgBox("Analysis period start year must be earlier than analysis period end year.", vbOKOnly)
         Else
             ' Subirrigation needs at least one crop; this is checked only after the years pass.
