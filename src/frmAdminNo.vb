@@ -240,8 +240,8 @@ mnuSaveAs_Click_Error:
             'months in the first two columns of the .ADD file - 9/25/02
             For i = 1 To numyrs
                 For j = 1 To 12
-                    ' imon follows j only when admYrFlg is 0.
-                    If admYrFlg = 0 Then imon = j
+                    ' imon is taken from the row's Month column.
+                    imon = CShort(Val(dgv1.Item(1, (i - 1) * 12 + j - 1).Value))
                     ' The year written comes from intInpBegYr, not from the grid's Year column.
                     Print(1, VB6.Format(intInpBegYr + i - 1, "####"))
                     ' The month is right-aligned in four characters, so year plus month fill eight
