@@ -95,10 +95,12 @@ Friend Class frmClimControl
 					Case 1
 						MsgBox("Effective precipitation method 3 is not valid for monthly Blaney-Criddle ET Method.")
 						EffPrecOption0.Checked = True
+						Exit Sub
 					Case 5
 						If pdyfile = "" Then
 							MsgBox("Unable to select effective precipitation method 3 until a daily precipitation file is defined.")
 							EffPrecOption0.Checked = True
+							Exit Sub
 						End If
 				End Select
 			End If
@@ -125,10 +127,12 @@ Friend Class frmClimControl
 					Case 1
 						MsgBox("Effective precipitation method 4 is not valid for monthly Blaney-Criddle ET Method.")
 						EffPrecOption0.Checked = True
+						Exit Sub
 					Case 5
 						If pdyfile = "" Then
 							MsgBox("Unable to select effective precipitation method 4 until a daily precipitation file is defined.")
 							EffPrecOption0.Checked = True
+							Exit Sub
 						End If
 				End Select
 			End If
@@ -153,10 +157,12 @@ Friend Class frmClimControl
 					Case 1
 						MsgBox("Effective precipitation method 5 is not valid for monthly Blaney-Criddle ET Method.")
 						EffPrecOption0.Checked = True
+						Exit Sub
 					Case 5
 						If pdyfile = "" Then
 							MsgBox("Unable to select effective precipitation method 5 until a daily precipitation file is defined.")
 							EffPrecOption0.Checked = True
+							Exit Sub
 						End If
 				End Select
 			End If
@@ -457,6 +463,7 @@ Friend Class frmClimControl
 		Me.Close()
 		Exit Sub
 error_Renamed: 
+		FileClose(1, 2)
 		' Error 32755 ends quietly. Any other error is shown, and the form stays open.
 		If Err.Number = 32755 Then Exit Sub
 		If Err.Number > 0 Then MsgBox("Error - " & Err.Description)
