@@ -363,8 +363,9 @@ Friend Class frmClimInfo_Alternative
         FileClose(1)
 
         ' From here on, cdsfile names the destination file. The header line written below
-        ' therefore carries the destination name, and later code that uses cdsfile reads the new
+        ' carries the original name kept in A2, and later code that uses cdsfile reads the new
         ' file.
+        A2 = cdsfile
         cdsfile = FileToOpen
 		
 		If Dir(cdsfile) <> "" Then
@@ -375,7 +376,7 @@ Friend Class frmClimInfo_Alternative
 		
         ' The output starts with these two header lines, followed by the original leading '#'
         ' lines.
-        PrintLine(1, "#" & "Modified from " & cdsfile & " by the StateCU interface - added new structure.")
+        PrintLine(1, "#" & "Modified from " & A2 & " by the StateCU interface - added new structure.")
         PrintLine(1, "# --------------------------------------------------------------------------")
 		
 		'Transfer comments at top of the CDS file to the new file
@@ -1409,7 +1410,7 @@ ErrHandler:
 	''' <summary>
 	''' Rewrites the climate station file from the Sta arrays. The existing file is overwritten, or
 	''' the user is prompted for a new name when PromptForNewFileName is True.
-	''' ExitFlagCreateClimateStationFile is True on entry and is cleared only by error 32755.
+	''' ExitFlagCreateClimateStationFile is True on entry and is cleared when the user cancels or an error is raised.
 	''' </summary>
 	Private Sub CreateClimateStationFile(ByRef PromptForNewFileName As Boolean)
 		Dim TmpStr As String
@@ -1435,6 +1436,7 @@ ErrHandler:
 					
 					DialogResult = CommonDialog1Save.ShowDialog
 					If DialogResult = Windows.Forms.DialogResult.Cancel Then
+						ExitFlagCreateClimateStationFile = False
                         If Err.Number() = 32755 Then
 							'User cancelled
 							ExitFlagCreateClimateStationFile = False
@@ -1512,8 +1514,8 @@ ErrHandler:
 				
 		End Select
 		
-        ' Channel 1 must be closed before the file is complete on disk. An error raised before
-        ' this line leaves both channels open.
+        ' Channel 1 must be closed before the file is complete on disk. If an error is raised
+        ' before this line, ErrHandler closes both channels.
         FileClose(1)
         FileClose(2)
 
@@ -1527,6 +1529,9 @@ ErrHandler:
         ElseIf Err.Number() > 0 Then
             MsgBox(Err.Description)
         End If
+        FileClose(1)
+        FileClose(2)
+        ExitFlagCreateClimateStationFile = False
         Exit Sub
 
     End Sub
@@ -1534,7 +1539,7 @@ ErrHandler:
 	''' <summary>
 	''' Rewrites the structure file from the Str arrays. It keeps the file's leading '#' lines, then
 	''' writes one main record and NumWts secondary records per structure.
-	''' ExitFlagCreateStructureFile is True on entry and is cleared only by error 32755.
+	''' ExitFlagCreateStructureFile is True on entry and is cleared when the user cancels or the file cannot be written.
 	''' </summary>
 	Private Sub CreateStructureFile(ByRef PromptForNewFileName As Boolean)
 		
@@ -1558,6 +1563,7 @@ ErrHandler:
 					
 					DialogResult = CommonDialog1Save.ShowDialog
 					If DialogResult = Windows.Forms.DialogResult.Cancel Then
+						ExitFlagCreateStructureFile = False
 						If Err.Number() = 32755 Then
 							'user cancelled
 							ExitFlagCreateStructureFile = False
@@ -1610,6 +1616,9 @@ ErrHandler:
                 PrintLine(1, WrkShortenedStr)
             Else 'Create Main STR Record returned FALSE and an error is assumed
                 MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.")
+                FileClose(1)
+                FileClose(2)
+                ExitFlagCreateStructureFile = False
                 Exit Sub
             End If
             ' NumWts holds text, and CInt fails on an empty or non-numeric entry. Every structure
@@ -1619,6 +1628,9 @@ ErrHandler:
                     PrintLine(1, WrkShortenedStr)
                 Else 'Create Secondary STR Record returned FALSE and an error is assumed
                     MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.")
+                    FileClose(1)
+                    FileClose(2)
+                    ExitFlagCreateStructureFile = False
                     Exit Sub
                 End If
             Next ishckStr
@@ -1636,6 +1648,9 @@ ErrHandler:
         ElseIf Err.Number() > 0 Then
             MsgBox(Err.Description)
         End If
+        FileClose(1)
+        FileClose(2)
+        ExitFlagCreateStructureFile = False
         Exit Sub
 
     End Sub
