@@ -149,8 +149,8 @@ Partial Friend Class frmClimWts
 
 25:     'validate weights
         ' A sum other than 1 is only a warning. OK continues with the weights as entered, and
-        ' Cancel returns False. The comparison is exact, with no tolerance.
-        If Val(txtTmpWt1.Text) + Val(txtTmpWt2.Text) + Val(txtTmpWt3.Text) + Val(txtTmpWt4.Text) + Val(txtTmpWt5.Text) <> 1 Then
+        ' Cancel returns False. The sum is rounded to two decimals, the stored precision, before comparing.
+        If System.Math.Round(Val(txtTmpWt1.Text) + Val(txtTmpWt2.Text) + Val(txtTmpWt3.Text) + Val(txtTmpWt4.Text) + Val(txtTmpWt5.Text), 2) <> 1 Then
             MyMsgBoxPrompt = "The temperature weight fractions do not sum to 1.0.  Select the OK button to continue or the Cancel button to change a value."
             MyMsgBoxStyle = MsgBoxStyle.OkCancel
             MyMsgBoxTitle = "Warning"
@@ -161,7 +161,7 @@ Partial Friend Class frmClimWts
         End If
 
 30:
-        If Val(txtPptWt1.Text) + Val(txtPptWt2.Text) + Val(txtPptWt3.Text) + Val(txtPptWt4.Text) + Val(txtPptWt5.Text) <> 1 Then
+        If System.Math.Round(Val(txtPptWt1.Text) + Val(txtPptWt2.Text) + Val(txtPptWt3.Text) + Val(txtPptWt4.Text) + Val(txtPptWt5.Text), 2) <> 1 Then
             MyMsgBoxPrompt = "The precipitation weight fractions do not sum to 1.0.  Select the OK button to continue or the Cancel button to change a value."
             MyMsgBoxStyle = MsgBoxStyle.OkCancel
             MyMsgBoxTitle = "Warning"
