@@ -301,9 +301,11 @@ Partial Class frmClimWts
 						' Focus is sent back to the box after the message so the user can correct
 						' the entry.
 						txtTmpWt1.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt1.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -311,6 +313,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtTmpWt1.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
@@ -325,9 +328,11 @@ Partial Class frmClimWts
 					Case Is < 0
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt2.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt2.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -335,6 +340,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtTmpWt2.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
@@ -349,9 +355,11 @@ Partial Class frmClimWts
 					Case Is < 0
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt3.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt3.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -359,6 +367,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtTmpWt3.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
@@ -373,9 +382,11 @@ Partial Class frmClimWts
 					Case Is < 0
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt4.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt4.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -383,6 +394,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtTmpWt4.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
@@ -397,9 +409,11 @@ Partial Class frmClimWts
 					Case Is < 0
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt5.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtTmpWt5.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -407,6 +421,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtTmpWt5.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
@@ -422,9 +437,11 @@ Partial Class frmClimWts
 					Case Is < 0
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtPptWt1.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtPptWt1.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -432,6 +449,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtPptWt1.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
@@ -443,9 +461,11 @@ Partial Class frmClimWts
 					Case Is < 0
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtPptWt2.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtPptWt2.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -453,6 +473,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtPptWt2.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
@@ -464,9 +485,11 @@ Partial Class frmClimWts
 					Case Is < 0
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtPptWt3.Focus()
+						e.Cancel = True
 					Case Is > 10
 						MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 						txtPptWt3.Focus()
+						e.Cancel = True
 					Case Else
 						'all is well
 				End Select
@@ -474,6 +497,7 @@ Partial Class frmClimWts
 				'trouble
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtPptWt3.Focus()
+				e.Cancel = True
 			End If
 		End If
 	End Sub
