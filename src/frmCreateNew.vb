@@ -132,7 +132,6 @@ Err_mnuSaveAs_Click:
             stime = LineInput(2)
             If Mid(stime, 1, 1) = "#" Then PrintLine(1, stime) Else GoTo clearitup
         Loop
-        GoTo closeitup
         'clean it up
 clearitup:
         Dim item As ListViewItem
@@ -144,13 +143,13 @@ clearitup:
                 If Trim(StrID(li1)) = Trim(item.SubItems(1).Text) Then selid = li1
             Next li1
             Dim line As String = ""
-            If CreateMainSTRRecord1(selid, line) Then PrintLine(1, line) Else MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.") : Return
+            If CreateMainSTRRecord1(selid, line) Then PrintLine(1, line) Else MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.") : FileClose(1) : FileClose(2) : Return
             ' NumWts must parse as an integer. Zero writes only the main record.
             For Li = 1 To Integer.Parse(NumWts(selid))
                 If CreateSecondarySTRRecord(selid, Li, line) Then
                     PrintLine(1, line)
                 Else
-                    MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.") : Return
+                    MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.") : FileClose(1) : FileClose(2) : Return
                 End If
             Next Li
 
