@@ -54,7 +54,7 @@ Friend Class frmCropCoef
                         xlabel = "Day of Year"
                         ylabel = "Crop Coefficient"
                     Case 2
-                        xlabel = "Percent of Year"
+                        xlabel = "Percent of Season"
                         ylabel = "Crop Coefficient"
                     Case Else
                         xlabel = "Day of Year"
