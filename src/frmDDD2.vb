@@ -256,7 +256,6 @@ Friend Class frmDDD2
         If Not Me.Validate Then Exit Sub
 
         save_as()
-        dirty_flag = False
 
     End Sub
 
@@ -354,8 +353,7 @@ Friend Class frmDDD2
 	''' Raised when typed text cannot be converted to the Single type of a day column.
 	''' </summary>
 	Private Sub dataGridView1_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
-		MessageBox.Show("Invalid cell entry.  Diversion must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-		If e.Exception IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
+		If e.Exception IsNot Nothing AndAlso (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 Then
 			MessageBox.Show("Invalid cell entry.  Diversion must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
 		End If
 	End Sub
@@ -400,9 +398,17 @@ Friend Class frmDDD2
                 End If
             Next
             Select Case .Item(1, row_index).Value
-                ' February rows add no further days, so a leap-year February 29 never enters the
-                ' total.
+                ' February rows add day 29 (column 30) only in leap years.
                 Case 2      ' February
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        one_value = .Item(30, row_index).Value
+                        If (one_value = -999) Or (row_total = -999) Then
+                            row_total = -999
+                        Else
+                            row_total = row_total + one_value
+                            day_cnt = day_cnt + 1
+                        End If
+                    End If
                 ' Thirty-day months add days 29 and 30 (columns 30–31). Any value left in day 31
                 ' is ignored.
                 Case 4, 6, 9, 11
