@@ -254,9 +254,11 @@ Friend Class frmDailyProcessing
         If isValid Then
             If n < 0 Then
                 MsgBox("Administration number must be a number between 0 and 99999", MsgBoxStyle.Critical)
+                e.Cancel = True
                 txtAdminNo.Focus()
             ElseIf n > 99999 Then
                 MsgBox("Administration number must be a number between 0 and 99999", MsgBoxStyle.Critical)
+                e.Cancel = True
                 txtAdminNo.Focus()
             Else
                 TMPiwrad = n.ToString("####0.00000")
