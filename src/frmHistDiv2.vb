@@ -604,9 +604,7 @@ Friend Class frmHistDiv2
     ''' the Single column.
     ''' </summary>
     Private Sub dataGridView1_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv_monthly_values.DataError
-        MessageBox.Show("Invalid cell entry.  Monthly value must be a number between 0 and 100,000 or -999.  Please enter a number or press 'Esc' to undo cell edits.")
-
-        If e.Exception IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
+        If e.Exception IsNot Nothing AndAlso (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 Then
             MessageBox.Show("Invalid cell entry.  Monthly value must be a number between 0 and 100,000 or -999.  Please enter a number or press 'Esc' to undo cell edits.")
         End If
     End Sub
