@@ -294,7 +294,6 @@ Friend Class frmPDY2
     ''' <remarks></remarks>
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        dirty_flag = False
     End Sub
 
     ''' <summary>
@@ -313,6 +312,7 @@ Friend Class frmPDY2
             pdyfile = SaveFileDialog1.FileName
             ' Save the PDY data to the new file
             save()
+            dirty_flag = False
             ' Get the RCU file so that the proper PDY input file is switched to the new file
             LoadRCUDataIntoSourceDataSet()
             CheckRCUDataInSourceDataSet()
@@ -411,11 +411,9 @@ Friend Class frmPDY2
 
         ' Handling this event replaces the grid's default error dialog for values that cannot be
         ' converted to Single.
-        MessageBox.Show("Invalid cell entry.  Precipitation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-
         If e.Exception IsNot Nothing AndAlso _
-            e.Context = DataGridViewDataErrorContexts.Commit Then
-            MessageBox.Show("Invalid cell entry.  Precipitaiton must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
+            (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 Then
+            MessageBox.Show("Invalid cell entry.  Precipitation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         End If
 
     End Sub
@@ -482,8 +480,17 @@ Friend Class frmPDY2
 
 
             Select Case .Item(1, row_index).Value
-                ' February adds nothing beyond day 28.
+                ' February adds day 29 only in leap years.
                 Case 2 ' February
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        single_value = Single.Parse(.Item(30, row_index).Value.ToString)
+                        If (single_value = -999 Or total_value = -999) Then
+                            total_value = -999
+                        Else
+                            total_value = total_value + single_value
+                            valuesOK = valuesOK + 1
+                        End If
+                    End If
                 Case 4, 6, 9, 11 'April, June, September, November
                     ' Thirty-day months add columns 30 and 31, which are days 29 and 30.
                     For j As Int16 = 30 To 31
