@@ -247,7 +247,6 @@ Friend Class frmSOL2
     End Sub
     Private Sub SaveAsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        Me.dirty_flag = False
 
     End Sub
 
@@ -264,6 +263,7 @@ Friend Class frmSOL2
             ' file is then rewritten to reference that same path.
             solfile = SaveFileDialog1.FileName
             save()
+            Me.dirty_flag = False
 
             'Modify rcu file to point at new sol file and bring to the top of the list of files
             Call LoadRCUDataIntoSourceDataSet()
@@ -349,8 +349,7 @@ Friend Class frmSOL2
 #Region "DataGridView Functions"
 
     Private Sub dataGridView1_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
-        MessageBox.Show("Invalid cell entry.  Solar radiation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-        If e.Exception IsNot Nothing AndAlso e.Context = DataGridViewDataErrorContexts.Commit Then
+        If e.Exception IsNot Nothing AndAlso (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 Then
             MessageBox.Show("Invalid cell entry.  Solar radiation must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         End If
     End Sub
@@ -416,11 +415,19 @@ Friend Class frmSOL2
                 End If
             Next
 
-            ' February adds nothing beyond day 28, so a day 29 value is never part of its average.
-            ' April, June, September and November add days 29 and 30. Every other month adds days
-            ' 29 to 31.
+            ' February adds day 29 only in leap years. April, June, September and November add days
+            ' 29 and 30. Every other month adds days 29 to 31.
             current_value = .Item(1, row_index).Value
             If current_value = 2 Then
+                If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                    single_value = Single.Parse(.Item(30, row_index).Value.ToString)
+                    If single_value = -999 Or sum = -999 Then
+                        sum = -999
+                    Else
+                        sum = sum + single_value
+                        count = count + 1
+                    End If
+                End If
             ElseIf current_value = 4 Or current_value = 6 Or current_value = 9 Or current_value = 11 Then
                 For i = 30 To 31
                     single_value = Single.Parse(.Item(i, row_index).Value.ToString)
