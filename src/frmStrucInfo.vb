@@ -526,8 +526,10 @@ ErrHandler: 'UPGRADE_WARNING: Return has a new behavior. Click for more: 'ms-hel
             If CreateMainSTRRecord1(i, aStringX) Then
                 PrintLine(1, aStringX)
             Else
-                ' Returns before CloseFiles, so files 1 and 2 remain open on this path.
+                ' Closes files 1 and 2 and returns without reaching CloseFiles.
                 MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.")
+                FileClose(1)
+                FileClose(2)
                 Exit Sub
             End If
 
@@ -542,6 +544,8 @@ ErrHandler: 'UPGRADE_WARNING: Return has a new behavior. Click for more: 'ms-hel
                     PrintLine(1, aStringX)
                 Else
                     MsgBox("Unrecoverable error creating STR file.  Current STR file may be unusable.")
+                    FileClose(1)
+                    FileClose(2)
                     Exit Sub
                 End If
             Next j
@@ -581,6 +585,12 @@ CloseFiles:
     Private Sub txtLatitude_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtLatitude.TextChanged
         'UPGRADE_WARNING: Couldn't resolve default property of object StrLat(selid). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
         StrLat(selid) = txtLatitude.Text
+        If iedit = 1 Then iedit = 0
+    End Sub
+
+
+    Private Sub txtElevation_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtElevation.TextChanged
+        StrElev(selid) = txtElevation.Text
         If iedit = 1 Then iedit = 0
     End Sub
 
