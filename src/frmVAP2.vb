@@ -255,7 +255,6 @@ Friend Class frmVAP2
     Private Sub SaveAsToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles SaveAsToolStripMenuItem.Click
 
         save_as()
-        dirty_flag = False
 
     End Sub
 
@@ -271,6 +270,7 @@ Friend Class frmVAP2
             ' The RCU file is then rewritten to refer to it.
             vapfile = SaveFileDialog1.FileName
             save()
+            dirty_flag = False
 
             'do rcu copy from source to target
             LoadRCUDataIntoSourceDataSet()
@@ -354,9 +354,7 @@ Friend Class frmVAP2
 
     Private Sub dataGridView1_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
 
-        MessageBox.Show("Invalid cell entry.  Vapor pressure must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-
-        If (e.Exception IsNot Nothing) AndAlso (e.Context = DataGridViewDataErrorContexts.Commit) Then
+        If (e.Exception IsNot Nothing) AndAlso ((e.Context And DataGridViewDataErrorContexts.Commit) <> 0) Then
             MessageBox.Show("Invalid cell entry.  Vapor pressure must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         End If
 
@@ -384,8 +382,8 @@ Friend Class frmVAP2
     End Sub
     
     ''' <summary>
-    ''' Averages only the days that exist in the row's month. February always uses 28 days, so day
-    ''' 29 is never included. Once any counted day is -999, the running sum stays -999 and the
+    ''' Averages only the days that exist in the row's month. February adds day 29 only in leap
+    ''' years. Once any counted day is -999, the running sum stays -999 and the
     ''' average is reported as missing. Example: a 30-day month whose days sum to 450 gets 450 / 30
     ''' = 15.0.
     ''' </summary>
@@ -411,7 +409,15 @@ Friend Class frmVAP2
             ' Column 1 holds the month number, 1 to 12.
             Select Case .Item(1, row_index).Value
                 Case 2 ' february
-
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        day_value = Single.Parse(.Item(30, row_index).Value.ToString())
+                        If day_value = -999 Or year_sum = -999 Then
+                            year_sum = -999
+                        Else
+                            year_sum += day_value
+                            count += 1
+                        End If
+                    End If
                 Case 4, 6, 9, 11 ' April, June, September, November
                     ' only add days 29 and 30
                     For i As Int16 = 30 To 31
