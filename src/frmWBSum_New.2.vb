@@ -235,6 +235,8 @@ Partial Friend Class frmWBSum_New
                         MyMsgBoxStyle = MsgBoxStyle.Critical
                         MyMsgBoxTitle = "Check Binary Data File"
                         MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                        FileClose(iDataFile)
+                        ReadDataFileHeaderRecordProgressBar.Visible = False
                         Exit Sub
                 End Select
             Next iVar
@@ -271,6 +273,8 @@ Partial Friend Class frmWBSum_New
                             MyMsgBoxStyle = MsgBoxStyle.Critical
                             MyMsgBoxTitle = "Check Binary Data File"
                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                            FileClose(iDataFile)
+                            ReadDataFileHeaderRecordProgressBar.Visible = False
                             Exit Sub
                     End Select
                 Next iTSVar
@@ -309,6 +313,15 @@ Partial Friend Class frmWBSum_New
                     Else
                         'no need to resize the list.
                     End If
+                End If
+
+                If bShrinkYearList And iEndYear < iBeginYear Then
+                    ' The new range does not overlap the loaded range, so the lists are kept.
+                    MyMsgBoxPrompt = "The years in this file do not overlap the years already loaded. The year lists are unchanged."
+                    MyMsgBoxStyle = MsgBoxStyle.Exclamation
+                    MyMsgBoxTitle = "Check Binary Data File"
+                    MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    bShrinkYearList = False
                 End If
 
                 If bShrinkYearList Then
