@@ -104,6 +104,7 @@ Partial Friend Class frmWBSum_New
         End If
         FileNo = FreeFile
 		FileOpen(FileNo, CommonDialog2Open.FileName, OpenMode.Input)
+		Try
 		' Each pass reads one full block in the same order Save_Click writes it. Any field that is
 		' missing or out of order shifts every later read.
 		Do While Not (EOF(FileNo))
@@ -164,7 +165,9 @@ Partial Friend Class frmWBSum_New
 			DataViewOptionsFlexGrid.RowSel = 0
 		End If
 
-		FileClose(FileNo)
+		Finally
+			FileClose(FileNo)
+		End Try
 
 	End Sub
 	
