@@ -25,6 +25,7 @@ Partial Friend Class frmWBSum_New
         Dim cWorkString As String
         Dim iTSIndex As Integer
         Dim iDataViewRecord As Short
+        Dim bFileLoaded As Boolean
 
         'Determine the number of time series to display
         NumTSToDisplay = (Val(VB6.GetItemString(EndYearList, EndYearList.SelectedIndex)) - Val(VB6.GetItemString(BeginYearList, BeginYearList.SelectedIndex)) + 1) * NumTSA
@@ -69,6 +70,8 @@ Partial Friend Class frmWBSum_New
                     ' NumTSA. Every later read is sized by these counts, so the reads below must
                     ' match the file byte for byte. One wrong length shifts every value after it.
                     FileOpen(iFileNumber, cPreviousFileName, OpenMode.Binary, OpenAccess.Read)
+                    bFileLoaded = False
+                    Try
 
                     'Get the following data from processing date part of basin summary file
                     'First, get the number of structures, time steps, and time series variables
@@ -334,6 +337,8 @@ Partial Friend Class frmWBSum_New
                     iBeginYear = varTSData(1, 1, iYearField)
                     'NOTE: this assumed monthly TS. Does not holds for daily or multiyear.
                     iEndYear = iBeginYear + Int(NumTS / NumTSA) - 1
+                    bFileLoaded = True
+                    Finally
 
                     'Close the binary input file
                     FileClose(iFileNumber)
@@ -342,6 +347,8 @@ Partial Friend Class frmWBSum_New
                     ' file is loaded.
                     ReadDataFileHeaderRecordProgressBar.Visible = False
                     ReadDataFileHeaderRecordProgressBar.Value = 0
+                    If Not bFileLoaded Then System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                    End Try
                 End If
 
                 ' Column 2 holds either strAllStructures or one station's ID and name text.
