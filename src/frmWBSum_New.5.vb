@@ -159,6 +159,7 @@ Partial Friend Class frmWBSum_New
                             MyMsgBoxStyle = vbCritical
                             MyMsgBoxTitle = "Check Binary Data File"
                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                            FileClose(MyFreeFile)
                             Exit Sub
                         End Try
                         varStructureData(iStr, iStrVar) = myIRecord
@@ -172,6 +173,7 @@ Partial Friend Class frmWBSum_New
                             MyMsgBoxStyle = vbCritical
                             MyMsgBoxTitle = "Check Binary Data File"
                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                            FileClose(MyFreeFile)
                             Exit Sub
                         End Try
                         varStructureData(iStr, iStrVar) = myRecord
@@ -189,6 +191,7 @@ Partial Friend Class frmWBSum_New
                                 MyMsgBoxStyle = vbCritical
                                 MyMsgBoxTitle = "Check Binary Data File"
                                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                                FileClose(MyFreeFile)
                                 Exit Sub
                             End Try
                             specificStringItem = specificStringItem & Chr(byteValue)
@@ -199,6 +202,7 @@ Partial Friend Class frmWBSum_New
                         MyMsgBoxStyle = vbCritical
                         MyMsgBoxTitle = "Check Binary Data File"
                         MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                        FileClose(MyFreeFile)
                         Exit Sub
                 End Select
             Next iStrVar
@@ -225,6 +229,7 @@ Partial Friend Class frmWBSum_New
                                 MyMsgBoxStyle = vbCritical
                                 MyMsgBoxTitle = "Check Binary Data File"
                                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                                FileClose(MyFreeFile)
                                 Exit Sub
                             End Try
                             varTSData(iStr, iTS, iTSVar) = myIRecord
@@ -238,6 +243,7 @@ Partial Friend Class frmWBSum_New
                                 MyMsgBoxStyle = vbCritical
                                 MyMsgBoxTitle = "Check Binary Data File"
                                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                                FileClose(MyFreeFile)
                                 Exit Sub
                             End Try
                             varTSData(iStr, iTS, iTSVar) = myRecord
@@ -255,6 +261,7 @@ Partial Friend Class frmWBSum_New
                                     MyMsgBoxStyle = vbCritical
                                     MyMsgBoxTitle = "Check Binary Data File"
                                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                                    FileClose(MyFreeFile)
                                     Exit Sub
                                 End Try
                                 specificStringItem = specificStringItem & Chr(byteValue)
@@ -265,6 +272,7 @@ Partial Friend Class frmWBSum_New
                             MyMsgBoxStyle = vbCritical
                             MyMsgBoxTitle = "Check Binary Data File"
                             MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                            FileClose(MyFreeFile)
                             Exit Sub
                     End Select
                 Next iTSVar
@@ -311,7 +319,7 @@ Partial Friend Class frmWBSum_New
         Call CompleteStateCUFileName(MyFileName)
 
         ' This overwrites any existing file at the path.
-        Dim sw As New StreamWriter(MyFileName)
+        Using sw As New StreamWriter(MyFileName)
         ' The begin and end years are written twice, followed by the fixed time-step and calendar
         ' labels.
         sw.WriteLine(iBeginYear.ToString & vbTab & iEndYear.ToString & vbTab & iBeginYear.ToString & vbTab & iEndYear.ToString & vbTab & "Monthly" & vbTab & "Calendar" & vbTab & "Show in Output")
@@ -418,6 +426,7 @@ Partial Friend Class frmWBSum_New
         Next iStrIndex
         sw.Flush()
         sw.Close()
+        End Using
         ReadDataFileHeaderRecordProgressBar.Visible = False
         Cursor.Current = Cursors.Default
     End Sub
