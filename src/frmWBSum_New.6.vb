@@ -64,6 +64,7 @@ Partial Friend Class frmWBSum_New
 
         iOutFileNum = FreeFile()
         FileOpen(iOutFileNum, cOutFileName, OpenMode.Output)
+        Try
 
         rMaxData = 0.0!
         'keep track of the maximum data value, used for determining format
@@ -244,7 +245,9 @@ Partial Friend Class frmWBSum_New
         Next iStrNum
 
         ' Clean up
-        FileClose(iOutFileNum)
+        Finally
+            FileClose(iOutFileNum)
+        End Try
 
         ' The file is closed before this call so the editor sees the complete report.
         misc.DisplayTextFileInEditor(cOutFileName)
