@@ -430,9 +430,11 @@ Partial Class frmWBSum_New
         FileClose(logFileId)
         ' The file is closed before it is shown, so the editor opens the complete output.
         Call DisplayTextFileInEditor(CommonDialog2Open.FileName)
-' Normal completion falls through to this label, and any error raised after On Error also jumps
-' here.
+        Exit Sub
+' Any error raised after On Error jumps here.
 wb_cancel_save:
+        If logFileId > 0 Then FileClose(logFileId)
+        MsgBox("Unable to write the report file: " & Err.Description, MsgBoxStyle.Exclamation)
         Exit Sub
     End Sub
 End Class
