@@ -34,8 +34,8 @@ Partial Friend Class frmWBSum_New
 		Dim AnnualPointsArray(,) As Integer
 		Dim MonthlyOutputArray(,) As Single
 		Dim MonthlyPointsArray(,) As Integer
-		' Any runtime error, not only a cancelled dialog, jumps to the end of the routine without
-		' a message.
+		' Any runtime error jumps to the end of the routine, which closes the file and shows a
+		' message.
 		On Error GoTo CancelPressed
 		CommonDialog2Save.OverwritePrompt = True
 		CommonDialog2Open.Filter = "All Files (*.*)|*.*|Custom Columnar Report Files (*.ccr)|*.ccr"
@@ -310,7 +310,12 @@ Partial Friend Class frmWBSum_New
         FileClose(Unit)
 		
 		DisplayTextFileInEditor(CommonDialog2Open.FileName)
+		Exit Sub
 CancelPressed: 
+		Dim ErrText As String = Err.Description
+		On Error Resume Next
+		If Unit <> 0 Then FileClose(Unit)
+		MsgBox(ErrText, MsgBoxStyle.Exclamation)
 	End Sub
 	''' <summary>
 	''' Index and label columns are never displayed. The name is trimmed before it is compared.
