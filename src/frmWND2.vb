@@ -258,7 +258,6 @@ Friend Class frmWND2
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
         save_as()
-        dirty_flag = False
     End Sub
 
     Private Sub save_as()
@@ -271,6 +270,7 @@ Friend Class frmWND2
             ' is then rewritten after this change of wnd file name.
             Dimensions.wndfile = SaveFileDialog1.FileName
             save()
+            dirty_flag = False
             'Load the rcu data.
             PublicFunctions.LoadRCUDataIntoSourceDataSet()
             'Check the rcu data in the source dataset.
@@ -350,10 +350,8 @@ Friend Class frmWND2
                 ByVal e As DataGridViewDataErrorEventArgs) Handles _
                 dgv_daily_values.DataError
 
-        MessageBox.Show("Invalid cell entry.  Wind speed must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-
         If (e.Exception IsNot Nothing) AndAlso _
-                e.Context = DataGridViewDataErrorContexts.Commit Then
+                (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 Then
             MessageBox.Show("Invalid cell entry.  Wind speed must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
         End If
 
@@ -391,8 +389,8 @@ Friend Class frmWND2
         With dgv_daily_values
             Dim Total As Single = 0
             Dim count As Short = 0
-            ' Columns 2 to 29 are days 1 to 28, which every month has. February adds nothing more,
-            ' so day 29 is never counted even in leap years.
+            ' Columns 2 to 29 are days 1 to 28, which every month has. February adds day 29
+            ' (column 30) only in leap years.
             For k = 2 To 29
                 If Single.Parse(.Item(k, row_index).Value.ToString) = -999 Or Total = -999 Then
                     Total = -999
@@ -403,6 +401,14 @@ Friend Class frmWND2
             Next
             Select Case .Item(1, row_index).Value
                 Case 2
+                    If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+                        If Single.Parse(.Item(30, row_index).Value.ToString) = -999 Or Total = -999 Then
+                            Total = -999
+                        Else
+                            Total = Total + Single.Parse(.Item(30, row_index).Value.ToString)
+                            count = count + 1
+                        End If
+                    End If
                 ' 30-day months add days 29 and 30 (columns 30 and 31); all other months add days
                 ' 29 to 31. Example: April with thirty values of 10 gives Total 300, count 30,
                 ' average 10.
