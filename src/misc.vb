@@ -160,7 +160,7 @@ Module misc
     End Sub
     
     Function RemoveChar(ByRef sValue As String, ByRef sChar As String) As String
-        Dim intPosition As Short
+        Dim intPosition As Integer
         Dim sOneChar As String
         Dim sNew As String
         sNew = ""
@@ -253,7 +253,8 @@ Module misc
         If file.Exists Then
             Dim intLine As Integer
             Try
-                With file.OpenText()
+                Using sr As System.IO.StreamReader = file.OpenText()
+                With sr
                     intLine = 0
                     Do While .Peek >= 0
                         intLine = intLine + 1
@@ -266,6 +267,7 @@ Module misc
                     Loop
                     .Close()
                 End With
+                End Using
                 intReadTextFileRecordsIntoArray = intLine
             Catch ex As Exception
                 intReadTextFileRecordsIntoArray = 0
