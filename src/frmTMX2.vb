@@ -279,7 +279,6 @@ Partial Friend Class frmTMX2
     End If
 
     save_as()
-    dirty_flag = False
   End Sub
 
   Private Sub save_as()
@@ -385,10 +384,8 @@ Partial Friend Class frmTMX2
   Private Sub dataGridView1_DataError(ByVal sender As Object, _
                                     ByVal e As DataGridViewDataErrorEventArgs) Handles dgv_daily_values.DataError
 
-    MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
-
     If (e.Exception IsNot Nothing) AndAlso _
-        e.Context = DataGridViewDataErrorContexts.Commit Then
+        (e.Context And DataGridViewDataErrorContexts.Commit) <> 0 Then
       MessageBox.Show("Invalid cell entry.  Temperature must be a number.  Please enter a number or press 'Esc' to undo cell edits.")
     End If
   End Sub
@@ -454,10 +451,17 @@ Partial Friend Class frmTMX2
       '    12           31
 
       Select Case .Item(1, row_index).Value
-        ' Columns 30-32 are skipped for February, so a leap-year February 29 never enters the
-        ' average.
+        ' Column 30, day 29, is added for February only in leap years.
         Case Is = 2 'February = 28 days
-          'all days of February have already been included
+          If Date.IsLeapYear(CInt(.Item(0, row_index).Value)) Then
+            val_temp = Single.Parse(.Item(30, row_index).Value.ToString)
+            If val_temp = -999 Or total = -999 Then
+              total = -999
+            Else
+              total = total + val_temp
+              tot_values_temp = tot_values_temp + 1
+            End If
+          End If
 
         Case Is = 4, 6, 9, 11 '30 days months
           ' Columns 30-31 are days 29-30.
