@@ -68,6 +68,7 @@ Partial Module ExcelCharting
                 MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                 MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
 
+                AppExcel.Quit()
                 Exit Sub
             End If
 

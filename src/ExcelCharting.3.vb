@@ -38,6 +38,7 @@ Partial Module ExcelCharting
                     MyMsgBoxStyle = MsgBoxStyle.Critical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    MyExcelApp.Quit()
                     Exit Sub
                 End If
             End If

@@ -60,6 +60,7 @@ Partial Module ExcelCharting
                     MyMsgBoxStyle = MsgBoxStyle.Critical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    MyExcel.Quit()
                     Exit Sub
                 End If
             End If

@@ -47,6 +47,7 @@ StartOfExcel:
                     MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    NewXL.Quit()
                     Exit Sub
                 End If
             End If
@@ -162,6 +163,7 @@ StartOfExcel:
                     MyMsgBoxStyle = MsgBoxStyle.OkOnly + MsgBoxStyle.Critical
                     MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
                     MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
+                    NewXL.Quit()
                     Exit Sub
                 End If
             End If
