@@ -32,14 +32,17 @@ Partial Friend Class frmClimWts
 				If wt < 0 Then
 					MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 					txtPptWt4.Focus()
+					eventArgs.Cancel = True
 				ElseIf wt > 10.0F Then
 					MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 					txtPptWt4.Focus()
+					eventArgs.Cancel = True
 				Else
 				End If
 			Else
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtPptWt4.Focus()
+				eventArgs.Cancel = True
 			End If
 		End If
 	End Sub
@@ -57,14 +60,17 @@ Partial Friend Class frmClimWts
 				If wt < 0 Then
 					MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 					txtPptWt5.Focus()
+					eventArgs.Cancel = True
 				ElseIf wt > 10.0F Then
 					MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 					txtPptWt5.Focus()
+					eventArgs.Cancel = True
 				Else
 				End If
 			Else
 				MsgBox("Invalid weight value. Enter a vlid value (0.0 to 10.0).")
 				txtPptWt5.Focus()
+				eventArgs.Cancel = True
 			End If
 		End If
 	End Sub
