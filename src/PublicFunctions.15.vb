@@ -17,7 +17,7 @@ Partial Module PublicFunctions
         CompleteStateCUFileName(myFileName)
         Dim i As Integer
         ' A StreamWriter given only a path replaces any existing file and writes UTF-8.
-        Dim sw As New StreamWriter(myFileName)
+        Using sw As New StreamWriter(myFileName)
         Dim myStationName() As String
 
         ' Output order: the given comment record, then one "# " line per table_list note for this
@@ -88,7 +88,7 @@ Partial Module PublicFunctions
         ' Rows are read in table order, so a later row for the same station and date overwrites an
         ' earlier one.
         For Each drow2 In StateCUTargetDataSet.Tables("stations_daily_vap").Rows
-            i1 = 1
+            i1 = -1
             For m2 As Int16 = 0 To MyCount - 1
                 If myStationName(m2) = drow2(0).ToString Then
                     i1 = m2
@@ -101,7 +101,7 @@ Partial Module PublicFunctions
             k2 = CShort(drow2(2))
             l2 = CShort(drow2(3))
 
-            vapValues(i1, j2 - vapminyr, k2 - 1, l2 - 1) = CSng(drow2(4))
+            If i1 >= 0 Then vapValues(i1, j2 - vapminyr, k2 - 1, l2 - 1) = CSng(drow2(4))
 
         Next
 
@@ -203,6 +203,7 @@ Partial Module PublicFunctions
             Next
         Next
         sw.Close()
+        End Using
 
     End Sub
     ''' <summary>
@@ -213,7 +214,7 @@ Partial Module PublicFunctions
 
         CompleteStateCUFileName(myFileName)
         Dim i As Integer
-        Dim sw As New StreamWriter(myFileName)
+        Using sw As New StreamWriter(myFileName)
         Dim myStationName() As String
 
         sw.WriteLine(myCommentRecord)
@@ -276,7 +277,7 @@ Partial Module PublicFunctions
         Dim k2 As Int16
         Dim l2 As Int16
         For Each drow2 In StateCUTargetDataSet.Tables("stations_daily_sol").Rows
-            i1 = 1
+            i1 = -1
             For m2 As Int16 = 0 To MyCount - 1
                 If myStationName(m2) = drow2(0).ToString Then
                     i1 = m2
@@ -288,7 +289,7 @@ Partial Module PublicFunctions
             k2 = CShort(drow2(2))
             l2 = CShort(drow2(3))
 
-            solValues(i1, j2 - solminyr, k2 - 1, l2 - 1) = CSng(drow2(4))
+            If i1 >= 0 Then solValues(i1, j2 - solminyr, k2 - 1, l2 - 1) = CSng(drow2(4))
 
         Next
 
@@ -376,6 +377,7 @@ Partial Module PublicFunctions
             Next
         Next
         sw.Close()
+        End Using
 
     End Sub
     ''' <summary>
@@ -386,7 +388,7 @@ Partial Module PublicFunctions
 
         CompleteStateCUFileName(myFileName)
         Dim i As Integer
-        Dim sw As New StreamWriter(myFileName)
+        Using sw As New StreamWriter(myFileName)
         Dim myStructureName() As String
 
         sw.WriteLine(myCommentRecord)
@@ -449,7 +451,7 @@ Partial Module PublicFunctions
         Dim k2 As Int16
         Dim l2 As Int16
         For Each drow2 In StateCUTargetDataSet.Tables("structures_daily_ddd").Rows
-            i1 = 1
+            i1 = -1
             For m2 As Int16 = 0 To MyCount - 1
                 If myStructureName(m2) = drow2(0).ToString Then
                     i1 = m2
@@ -459,7 +461,7 @@ Partial Module PublicFunctions
             k2 = CShort(drow2(2))
             l2 = CShort(drow2(3))
 
-            dddValues(i1, j2 - dddminyr, k2 - 1, l2 - 1) = CSng(drow2(4))
+            If i1 >= 0 Then dddValues(i1, j2 - dddminyr, k2 - 1, l2 - 1) = CSng(drow2(4))
 
         Next
 
@@ -551,6 +553,7 @@ Partial Module PublicFunctions
             Next
         Next
         sw.Close()
+        End Using
 
     End Sub
     ''' <summary>
@@ -561,7 +564,7 @@ Partial Module PublicFunctions
 
         CompleteStateCUFileName(myFileName)
         Dim i As Integer
-        Dim sw As New StreamWriter(myFileName)
+        Using sw As New StreamWriter(myFileName)
 
         sw.WriteLine(myCommentRecord)
 
@@ -662,6 +665,7 @@ Partial Module PublicFunctions
         Next
 
         sw.Close()
+        End Using
 
     End Sub
 End Module
