@@ -25,6 +25,7 @@ Public Class ClimateStationDataPreviewForm
 
         ' The wait cursor only covers the station fetch and table building, not the login above.
         Me.Cursor = Cursors.WaitCursor
+        Try
 
 
         ' Only the first station returned is shown. If the result is empty, cs(0) throws and the
@@ -146,7 +147,9 @@ Public Class ClimateStationDataPreviewForm
 
         ' Set here, this title replaces the designer's caption.
         Me.Text = "StateCU: Preview climate station information"
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 

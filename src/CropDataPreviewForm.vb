@@ -20,6 +20,7 @@ Public Class CropDataPreviewForm
 
         ' Set the cursor to an hour glass
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         ' Quotes are doubled so a name containing an apostrophe still forms a valid Select filter.
         ' A crop name of Nothing is matched as an empty name. Only the first matching row is
@@ -127,6 +128,8 @@ Public Class CropDataPreviewForm
         Me.Text = "StateCU: Crop information."
 
         ' Reset the cursor
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
     End Sub
 End Class

@@ -61,6 +61,7 @@ Public Class DiversionDataPreviewForm2
         ''----------------------------------------------------------------------'
 
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         myLogin = myWS.StateCuLogin(Dimensions.hbws_username, Dimensions.hbws_password)
 
@@ -114,7 +115,9 @@ Public Class DiversionDataPreviewForm2
         End If
 
 
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 End Class

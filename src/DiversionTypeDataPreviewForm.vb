@@ -47,6 +47,7 @@ Public Class DiversionTypeDataPreviewForm
         ''----------------------------------------------------------------------'
 
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         ' The wait cursor covers only this fetch; login runs under the default cursor.
         Dim objArr() As StructureDiversionsTS = myWS.GetStructureDiversions(wd_id)
@@ -56,7 +57,9 @@ Public Class DiversionTypeDataPreviewForm
         DataGridView1.DataSource = objArr
         Me.Text = "Preview structure " + wd_id + " diversion data."
 
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 

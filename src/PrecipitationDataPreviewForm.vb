@@ -53,6 +53,7 @@ Public Class PrecipitationDataPreviewForm
 
         'active the cursor
         Me.Cursor = Cursors.WaitCursor
+        Try
 
         'enable the data grid
         Me.DataGridView1.Enabled = True
@@ -109,7 +110,9 @@ Public Class PrecipitationDataPreviewForm
         End With
 
         'restore the cursor
+        Finally
         Me.Cursor = Cursors.Default
+        End Try
 
     End Sub
 
