@@ -14,8 +14,8 @@ Public Class ClimateEditorTests
 
     ''' <summary>
     ''' A copy of the sample scenario. fields makes it a climate station scenario (iclim 0, whose
-    ''' structures are fields); daily makes it a daily one (ioption 5) with one year of daily
-    ''' data for STATION1 in each daily file.
+    ''' structures are fields); daily makes it a daily one (ioption 5) with one year, the leap year
+    ''' 2004, of daily data for STATION1 in each daily file.
     ''' </summary>
     Private Shared Function Scenario(Optional ByVal fields As Boolean = False, Optional ByVal daily As Boolean = False) As String
         Dim folder As String = CopyScenario("basin")
@@ -24,9 +24,9 @@ Public Class ClimateEditorTests
         If daily Then
             File.WriteAllText(ccu, File.ReadAllText(ccu).Replace("1                      - flag1", "5                      - flag1"))
             For Each kind As String In {"tmx", "tmn", "pdy", "wnd", "sol", "vap"}
-                Dim lines As New List(Of String) From {"    1/2001  -     12/2001       CYR"}
+                Dim lines As New List(Of String) From {"    1/2004  -     12/2004       CYR"}
                 For month As Integer = 1 To 12
-                    lines.Add(String.Format("2001  {0,2} {1,-12}", month, "STATION1") & String.Concat(Enumerable.Repeat(String.Format("{0,8:0.0}", 10), 31)))
+                    lines.Add(String.Format("2004  {0,2} {1,-12}", month, "STATION1") & String.Concat(Enumerable.Repeat(String.Format("{0,8:0.0}", 10), 31)))
                 Next
                 File.WriteAllLines(Path.Combine(folder, "basin." & kind), lines)
                 File.AppendAllText(Path.Combine(folder, "basin.rcu"), kind & " = basin." & kind & vbLf)
@@ -226,15 +226,18 @@ Public Class ClimateEditorTests
         Assert.Equal("2002 STATION1       04/25   05/10   09/25  -999.0", DataLine(fd, "2002 STATION1"))
     End Sub
 
-    ''' <summary>The daily editors, each on its own file of a daily (ioption 5) scenario.</summary>
+    ''' <summary>
+    ''' The daily editors, each on its own file of a daily (ioption 5) scenario. February's average
+    ''' (or total, for precipitation) counts day 29 of the leap year.
+    ''' </summary>
     <Theory>
-    <InlineData("ViewDailyMaxTempButton", "frmTMX2", "tmx")>
-    <InlineData("ViewDailyMinTempButton", "frmTMN2", "tmn")>
-    <InlineData("ViewDailyPrecipButton", "frmPDY2", "pdy")>
-    <InlineData("ViewDailyWindSpeedButton", "frmWND2", "wnd")>
-    <InlineData("ViewDailySolarRadButton", "frmSOL2", "sol")>
-    <InlineData("ViewDailyVaporPressButton", "frmVAP2", "vap")>
-    Public Sub DailyEditIsSaved(ByVal button As String, ByVal formName As String, ByVal kind As String)
+    <InlineData("ViewDailyMaxTempButton", "frmTMX2", "tmx", 10.25!)>
+    <InlineData("ViewDailyMinTempButton", "frmTMN2", "tmn", 10.25!)>
+    <InlineData("ViewDailyPrecipButton", "frmPDY2", "pdy", 297.25!)>
+    <InlineData("ViewDailyWindSpeedButton", "frmWND2", "wnd", 10.25!)>
+    <InlineData("ViewDailySolarRadButton", "frmSOL2", "sol", 10.25!)>
+    <InlineData("ViewDailyVaporPressButton", "frmVAP2", "vap", 10.25!)>
+    Public Sub DailyEditIsSaved(ByVal button As String, ByVal formName As String, ByVal kind As String, ByVal february As Single)
         Dim folder As String = Scenario(daily:=True)
         InClimateInfo(folder, Sub(climInfo)
                                   WhileShown(formName, Sub() CType(CallByName(climInfo, button, CallType.Get), Button).PerformClick(),
@@ -242,11 +245,13 @@ Public Class ClimateEditorTests
                                                  Dim grid As DataGridView = CType(f.Controls.Find("dgv_daily_values", True)(0), DataGridView)
                                                  Assert.Equal(10.0!, CSng(grid(2, 0).Value))
                                                  Assert.True(EditCell(grid, 2, 0, "12.5"))
+                                                 Assert.True(EditCell(grid, 30, 1, "17.25"))
+                                                 Assert.Equal(february, CSng(grid(33, 1).Value))
                                                  f.GetType().GetMethod("mnuSave_Click").Invoke(f, {Nothing, EventArgs.Empty})
                                              End Sub)
                               End Sub)
         Assert.Empty(Shown)
-        Assert.Equal(12.5, Val(Mid(DataLine(Path.Combine(folder, "basin." & kind), "2001   1 STATION1"), 22, 8)))
+        Assert.Equal(12.5, Val(Mid(DataLine(Path.Combine(folder, "basin." & kind), "2004   1 STATION1"), 22, 8)))
     End Sub
 
     <Fact>

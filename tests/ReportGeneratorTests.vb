@@ -240,6 +240,8 @@ Public Class ReportGeneratorTests
             Assert.Equal({"2002", "3", Iwr(1, 2002, 3).ToString("0.00"), Pumping(1, 3).ToString("0.00")}, march)
             Dim total() As String = ccrLines(Array.IndexOf(ccrLines, "Annual Totals") + 2).Substring(25).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
             Assert.Equal(Enumerable.Range(1, 12).Sum(Function(m) Pumping(1, m)).ToString("0.00"), total(2))
+            ' Each data type keeps its own short column label.
+            Assert.Equal({"SW CU", "RIV DIV SR", "RIV DIV JR", "RIV DIV OTH"}, {"Crop CU from SW", "River Diversion_Senior", "River Diversion_Junior", "River Diversion_Other"}.Select(Function(t) statecui.PublicFunctions.get_short_parameter_string(t)))
         Finally
             CloseAll(generator)
         End Try

@@ -40,13 +40,30 @@ Public Class StructureEditorTests
         End Using
 
         Assert.Contains("0100502      40.40  5450.00  Rio Grande County   10190007  Ditch Two                  2  0.2000", File.ReadAllText(Path.Combine(folder, "basin.str")))
-        OpenScenario(folder)
+        main = OpenScenario(folder)
         Assert.Equal("Rio Grande County", Trim(statecui.Dimensions.StrLoc1(2)))
         Assert.Equal("5450.00", Trim(statecui.Dimensions.StrElev(2)))
         ' The soil moisture capacity shown for each selected structure is written back unchanged.
         Assert.Equal("0.1500", Trim(statecui.Dimensions.StrSoil(1)))
         Assert.Equal("0.2000", Trim(statecui.Dimensions.StrSoil(2)))
         Assert.Equal("STATION2", Trim(statecui.Dimensions.WtdClimID(2, 2)))
+
+        ' An elevation typed before another structure is selected is saved too.
+        Using w As New ModalWatcher
+            w.Dialogs("frmStrucInfo") = Sub(f)
+                                            Dim info As statecui.frmStrucInfo = DirectCast(f, statecui.frmStrucInfo)
+                                            info.ListView2.SelectedItems.Clear()
+                                            info.ListView2.Items(1).Selected = True
+                                            info.PopulateFormAfterListClick2()
+                                            info.txtElevation.Text = "5500"
+                                            info.ListView2.SelectedItems.Clear()
+                                            info.ListView2.Items(0).Selected = True
+                                            info.PopulateFormAfterListClick2()
+                                            info.mnuSave_Click(Nothing, EventArgs.Empty)
+                                        End Sub
+            main.mnuStrucInfo_Click(Nothing, EventArgs.Empty)
+        End Using
+        Assert.Contains("0100502      40.40  5500.00", File.ReadAllText(Path.Combine(folder, "basin.str")))
     End Sub
 
     <Fact>
