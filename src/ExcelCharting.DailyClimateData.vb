@@ -80,7 +80,7 @@ Partial Module ExcelCharting
         Dim intLastMonthToGraf As Short
         Dim intLastYearToGraf As Short
         Dim DayCounterMax As Short
-        Dim ValuesWriven As Short
+        Dim ValuesWritten As Short
         Dim RowCounterForExcelOutput As Short
         Dim ValuesToGraf As Short
         Dim FirstDayRowTitle As Short
@@ -110,7 +110,7 @@ Partial Module ExcelCharting
         ReDim ValueOpt(ValuesToGraf - 1, 0)
         ' One row per grid row, header included, and 34 columns: Year, Month, Day1 to Day31.
         ReDim RawDataValuesOpt(MSFlexGridtoChart.Rows - 1, 33)
-        ValuesWriven = 0
+        ValuesWritten = 0
         For RowCounterForExcelOutput = 1 To MSFlexGridtoChart.Rows
             ' The grid's own header row is copied as-is.
             If RowCounterForExcelOutput = 1 Then
@@ -131,9 +131,9 @@ Partial Module ExcelCharting
                     ' Counts across all months, so the date and value arrays stay one entry per
                     ' calendar day. This matches ValuesToGraf only when the months have no gaps or
                     ' repeats.
-                    ValuesWriven = ValuesWriven + 1
-                    DateOpt(ValuesWriven - 1, 0) = DateSerial(YearCounter, MonthCounter, DayCounter)
-                    ValueOpt(ValuesWriven - 1, 0) = Val(MSFlexGridtoChart.TextMatrix(RowCounterForExcelOutput - 1, intColumnCounterToOutput - 1))
+                    ValuesWritten = ValuesWritten + 1
+                    DateOpt(ValuesWritten - 1, 0) = DateSerial(YearCounter, MonthCounter, DayCounter)
+                    ValueOpt(ValuesWritten - 1, 0) = Val(MSFlexGridtoChart.TextMatrix(RowCounterForExcelOutput - 1, intColumnCounterToOutput - 1))
                 Next DayCounter
                 ' Cells past the month's end (e.g. Day30 and Day31 in February) still go to the
                 ' raw sheet but are left out of the daily series.
@@ -156,12 +156,12 @@ Partial Module ExcelCharting
             .Range(.Cells(FirstDayRowTitle, FirstDayProcessedTitle), .Cells(FirstDayRowTitle + 35000, FirstDayProcessedTitle)).ClearContents()
             ' Layout: title at row 25, axis labels at row 26, dates in column A and values in
             ' column B from row 27.
-            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedTitle), .Cells(FirstDayRowTitle - 1 + ValuesWriven, FirstDayProcessedTitle)).Value = VB6.CopyArray(DateOpt)
+            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedTitle), .Cells(FirstDayRowTitle - 1 + ValuesWritten, FirstDayProcessedTitle)).Value = VB6.CopyArray(DateOpt)
             .Cells(FirstDayRowTitle - 2, FirstDayProcessedTitle).Value = strChartTitle
             .Cells(FirstDayRowTitle - 1, FirstDayProcessedTitle).Value = strXAxisLabel
             .Cells(FirstDayRowTitle - 1, FirstDayProcessedData).Value = strYAxisLabel
             .Range(.Cells(FirstDayRowTitle, FirstDayProcessedData), .Cells(FirstDayRowTitle + 35000, FirstDayProcessedData)).ClearContents()
-            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedData), .Cells(FirstDayRowTitle - 1 + ValuesWriven, FirstDayProcessedData)).Value = VB6.CopyArray(ValueOpt)
+            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedData), .Cells(FirstDayRowTitle - 1 + ValuesWritten, FirstDayProcessedData)).Value = VB6.CopyArray(ValueOpt)
         End With
         ' Made visible only after all data is written, so a newly started Excel shows the finished
         ' workbook.
@@ -232,7 +232,7 @@ Partial Module ExcelCharting
         Dim intLastMonthToGraf As Short
         Dim intLastYearToGraf As Short
         Dim DayCounterMax As Short
-        Dim ValuesWriven As Short
+        Dim ValuesWritten As Short
         Dim RowCounterForExcelOutput As Short
         Dim ValuesToGraf As Short
         Dim FirstDayRowTitle As Short
@@ -257,7 +257,7 @@ Partial Module ExcelCharting
         ' One extra row for the headers added below, so data row r of the grid goes to array row r
         ' + 1.
         ReDim RawDataValuesOpt(DataGridViewtoChart.Rows.Count, 33)
-        ValuesWriven = 0
+        ValuesWritten = 0
         RawDataValuesOpt(0, 0) = "Year"
         RawDataValuesOpt(0, 1) = "Month"
         For intColumnCounterToOutput = 1 To 31
@@ -278,10 +278,10 @@ Partial Module ExcelCharting
                 'put each value on this row into the array of data to print out
                 RawDataValuesOpt(RowCounterForExcelOutput, intColumnCounterToOutput - 1) = DataGridViewtoChart.Item(intColumnCounterToOutput - 1, RowCounterForExcelOutput - 1).Value
 
-                ValuesWriven = ValuesWriven + 1
-                DateOpt(ValuesWriven - 1, 0) = DateSerial(YearCounter, MonthCounter, DayCounter)
+                ValuesWritten = ValuesWritten + 1
+                DateOpt(ValuesWritten - 1, 0) = DateSerial(YearCounter, MonthCounter, DayCounter)
                 'fill value array
-                ValueOpt(ValuesWriven - 1, 0) = DataGridViewtoChart.Item(intColumnCounterToOutput - 1, RowCounterForExcelOutput - 1).Value
+                ValueOpt(ValuesWritten - 1, 0) = DataGridViewtoChart.Item(intColumnCounterToOutput - 1, RowCounterForExcelOutput - 1).Value
             Next DayCounter
             ' Days past the month's end go to the raw sheet only.
             For intColumnCounterToOutput = DayCounterMax + 2 + 1 To 34
@@ -299,12 +299,12 @@ Partial Module ExcelCharting
             ' Same layout as the FlexGrid version: title row 25, labels row 26, dates and values
             ' from row 27.
             .Range(.Cells(FirstDayRowTitle, FirstDayProcessedTitle), .Cells(FirstDayRowTitle + 35000, FirstDayProcessedTitle)).ClearContents()
-            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedTitle), .Cells(FirstDayRowTitle - 1 + ValuesWriven, FirstDayProcessedTitle)).Value = VB6.CopyArray(DateOpt)
+            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedTitle), .Cells(FirstDayRowTitle - 1 + ValuesWritten, FirstDayProcessedTitle)).Value = VB6.CopyArray(DateOpt)
             .Cells(FirstDayRowTitle - 2, FirstDayProcessedTitle).Value = strChartTitle
             .Cells(FirstDayRowTitle - 1, FirstDayProcessedTitle).Value = strXAxisLabel
             .Cells(FirstDayRowTitle - 1, FirstDayProcessedData).Value = strYAxisLabel
             .Range(.Cells(FirstDayRowTitle, FirstDayProcessedData), .Cells(FirstDayRowTitle + 35000, FirstDayProcessedData)).ClearContents()
-            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedData), .Cells(FirstDayRowTitle - 1 + ValuesWriven, FirstDayProcessedData)).Value = VB6.CopyArray(ValueOpt)
+            .Range(.Cells(FirstDayRowTitle, FirstDayProcessedData), .Cells(FirstDayRowTitle - 1 + ValuesWritten, FirstDayProcessedData)).Value = VB6.CopyArray(ValueOpt)
         End With
         ExcelApp.Visible = True
     End Sub

@@ -26,16 +26,16 @@ Partial Module PublicFunctions
         fo_file = New StreamWriter(myFileName)
         Try
 
-        Dim IntData() As String
+        Dim stationIds() As String
 
         fo_file.WriteLine(myCommentRecord)
 
         Dim fo_irr_data As DataRow
-        Dim graph As DataRow()
-        graph = StateCUTargetDataSet.Tables("table_list").Select("name = 'stations_precip'")
-        For i As Integer = 1 To graph.Length
+        Dim noteRows As DataRow()
+        noteRows = StateCUTargetDataSet.Tables("table_list").Select("name = 'stations_precip'")
+        For i As Integer = 1 To noteRows.Length
             ' Notes are written with a "# " prefix so the reader treats them as comment lines.
-            fo_file.WriteLine("# " & graph(i - 1)("note").ToString) 'The note is a comment, needs to be in a record that has the correct field
+            fo_file.WriteLine("# " & noteRows(i - 1)("note").ToString) 'The note is a comment, needs to be in a record that has the correct field
         Next
 
         ' Copied records are written unchanged, ahead of the generated data lines.
@@ -57,17 +57,17 @@ Partial Module PublicFunctions
                 ' Linear scan of the ids gathered so far this year, so each station is written
                 ' once per year in first-seen order.
                 For h As Integer = 0 To datasetyearcount - 1
-                    If IntData(h) = datasetyearrow.Item("id") Then
+                    If stationIds(h) = datasetyearrow.Item("id") Then
                         duplicate = True
                     End If
                 Next
 
                 If Not duplicate Then
-                    ' IntData is reused across years while datasetyearcount restarts at 0, so each
+                    ' stationIds is reused across years while datasetyearcount restarts at 0, so each
                     ' year overwrites the earlier ids from the start. The upper bound of count + 1
                     ' always leaves room for the next id.
-                    ReDim Preserve IntData(datasetyearcount + 1)
-                    IntData(datasetyearcount) = datasetyearrow.Item("id").ToString
+                    ReDim Preserve stationIds(datasetyearcount + 1)
+                    stationIds(datasetyearcount) = datasetyearrow.Item("id").ToString
                     datasetyearcount = datasetyearcount + 1
                 End If
             Next
@@ -87,7 +87,7 @@ Partial Module PublicFunctions
                 Dim month As Short
                 For month = 1 To 12
                     'find month record in data set
-                    measurement_dataset = StateCUTargetDataSet.Tables("stations_precip").Select("year = " & Format$(year) & " and " & "month = " & Format$(month) & " and " & "id = '" & IntData(i4) & "'")
+                    measurement_dataset = StateCUTargetDataSet.Tables("stations_precip").Select("year = " & Format$(year) & " and " & "month = " & Format$(month) & " and " & "id = '" & stationIds(i4) & "'")
                     ' Takes the first matching row. Every station listed for a year must have a
                     ' row for all 12 months, or this index throws.
                     FldData(month - 1) = measurement_dataset(0)("precip")
@@ -111,7 +111,7 @@ Partial Module PublicFunctions
                 ' columns. Example: year 987 becomes " 987 ".
                 header_string = Space(4 - Len(VB.Format(year, "###0"))) & Format(year, "###0") & Space(1)
 
-                header_string = header_string & Left(IntData(i4), 12) & Space(12 - Len(Left(IntData(i4), 12)))
+                header_string = header_string & Left(stationIds(i4), 12) & Space(12 - Len(Left(stationIds(i4), 12)))
                 For month = 1 To 12
                     ' Each month takes 8 columns with two decimals. Example: 1.5 gives "    1.50".
                     ' Space throws on a negative count, so a value formatted wider than 8
@@ -143,15 +143,15 @@ Partial Module PublicFunctions
         fo_file = New StreamWriter(myFileName)
         Try
 
-        Dim IntData() As String
+        Dim stationIds() As String
 
         fo_file.WriteLine(myCommentRecord)
 
         Dim fo_irr_data As DataRow
-        Dim graph As DataRow()
-        graph = StateCUTargetDataSet.Tables("table_list").Select("name = 'stations_frostdate'")
-        For i As Integer = 1 To graph.Length
-            fo_file.WriteLine("# " & graph(i - 1)("note").ToString) 'The note is a comment, needs to be in a record that has the correct field
+        Dim noteRows As DataRow()
+        noteRows = StateCUTargetDataSet.Tables("table_list").Select("name = 'stations_frostdate'")
+        For i As Integer = 1 To noteRows.Length
+            fo_file.WriteLine("# " & noteRows(i - 1)("note").ToString) 'The note is a comment, needs to be in a record that has the correct field
         Next
 
         For Each fo_irr_data In StateCUTargetDataSet.Tables("fd_copied_records").Rows
@@ -170,14 +170,14 @@ Partial Module PublicFunctions
                 Dim duplicate As Boolean = False
 
                 For h As Integer = 0 To datasetyearcount - 1
-                    If IntData(h) = datasetyearrow.Item("id") Then
+                    If stationIds(h) = datasetyearrow.Item("id") Then
                         duplicate = True
                     End If
                 Next
 
                 If Not duplicate Then
-                    ReDim Preserve IntData(datasetyearcount + 1)
-                    IntData(datasetyearcount) = datasetyearrow.Item("id").ToString
+                    ReDim Preserve stationIds(datasetyearcount + 1)
+                    stationIds(datasetyearcount) = datasetyearrow.Item("id").ToString
                     datasetyearcount = datasetyearcount + 1
                 End If
             Next
@@ -186,7 +186,7 @@ Partial Module PublicFunctions
                 Dim measurement_dataset() As DataRow
 
                 'get stations_Frostdate row values for each column
-                measurement_dataset = StateCUTargetDataSet.Tables("stations_frostdate").Select("year = " & Format$(year) & " and id = '" & IntData(i4) & "'")
+                measurement_dataset = StateCUTargetDataSet.Tables("stations_frostdate").Select("year = " & Format$(year) & " and id = '" & stationIds(i4) & "'")
                 Dim month As Integer = 0
                 Dim day As Integer = 0
 
@@ -234,7 +234,7 @@ Partial Module PublicFunctions
                 Dim header_string As String = ""
                 header_string = Space(4 - Len(VB.Format(year, "###0"))) & Format(year, "###0") & Space(1)
 
-                header_string = header_string & Left(IntData(i4), 12) & Space(12 - Len(Left(IntData(i4), 12)))
+                header_string = header_string & Left(stationIds(i4), 12) & Space(12 - Len(Left(stationIds(i4), 12)))
                 ' The dates are written in the order l28, l32, f32, f28, each right-justified in 8
                 ' columns.
                 header_string = header_string & Space(8 - Len(l28)) & l28

@@ -384,8 +384,8 @@ Partial Module PublicFunctions
         ' There is one "# note" line for each table_list entry named scenario_files. With no such
         ' entry, only the dashed separator follows the comment record.
         Dim scenario_file_table_list_rows() As DataRow = StateCUTargetDataSet.Tables("table_list").Select("name = 'scenario_files'")
-        Dim number_command_blocks As Int16 = scenario_file_table_list_rows.Length
-        For a As Int16 = 1 To number_command_blocks
+        Dim scenario_file_note_count As Int16 = scenario_file_table_list_rows.Length
+        For a As Int16 = 1 To scenario_file_note_count
             sw.WriteLine("# " & scenario_file_table_list_rows(a - 1)("note").ToString)
         Next
 
@@ -426,8 +426,8 @@ Partial Module PublicFunctions
         ' ahead of the fixed header.
         Dim climate_stations_table_list_rows() As DataRow = StateCUTargetDataSet.Tables("table_list").Select("name = 'climate_stations'")
         Dim climate_stations_table_list_row As DataRow
-        Dim number_vegetable_blocks As Integer = climate_stations_table_list_rows.Length
-        For a = 1 To number_vegetable_blocks
+        Dim climate_station_note_count As Integer = climate_stations_table_list_rows.Length
+        For a = 1 To climate_station_note_count
             sw.WriteLine("# " & climate_stations_table_list_rows(a - 1)("note").ToString)
         Next
         sw.WriteLine("# ------------------------------------------------ ")

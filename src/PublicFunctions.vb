@@ -74,7 +74,7 @@ Partial Module PublicFunctions
     '-------------------------------------------------------------------
     Sub WizardExitNormal()
 
-        Dim structureRowList() As DataRow
+        Dim scenarioTypeRows() As DataRow
         Dim structureRow As DataRow
         Dim structuresToClimateStationsRow As DataRow
         Dim climateStationRow As DataRow
@@ -88,10 +88,10 @@ Partial Module PublicFunctions
         Dim precipWeight As Single
 
         'Decides the scenario type option button selected
-        structureRowList = StateCUDataSet.Tables("wizard_options_selected").Select("name = 'scenario_type'")
+        scenarioTypeRows = StateCUDataSet.Tables("wizard_options_selected").Select("name = 'scenario_type'")
         ' This assumes a "scenario_type" row exists in wizard_options_selected. An empty selection
         ' fails on index 0.
-        If structureRowList(0).Item("value_int16") = ScenarioTypes.climateStation Then
+        If scenarioTypeRows(0).Item("value_int16") = ScenarioTypes.climateStation Then
 
             ' In climate station only scenario, we need to create the string file to build the
             ' link between the structure and climate stations

@@ -962,9 +962,9 @@ Public Class WizardChooseStructureForm
         If String.IsNullOrEmpty(newValue.FormattedValue.ToString()) Then
             NotifyUserAndForceRedo("Please enter a division number (1-7)", newValue)
         Else 'If the location is correct
-            Dim WDname As String = newValue.FormattedValue.ToString()
-            Dim theShortDiv As New Short()
-            If Not Short.TryParse(WDname, theShortDiv) Then
+            Dim divisionText As String = newValue.FormattedValue.ToString()
+            Dim division As New Short()
+            If Not Short.TryParse(divisionText, division) Then
                 ' handle bad cast
                 NotifyUserAndForceRedo("Please enter a division number (1-7)", newValue)
             ElseIf Single.Parse(newValue.FormattedValue.ToString()) < 0 Then

@@ -8,7 +8,7 @@ Partial Friend Class frmStrucControl
 	Public Sub frmStrucControl_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo WinLoadErr
 
-        Dim Rching As Short
+        Dim index As Short
         Dim u As Short
 
 		Initializing = True
@@ -38,11 +38,11 @@ Partial Friend Class frmStrucControl
         ' Every tab panel gets the same bounds so they stack in one place, and bringing the selected
         ' tab's panel to the front shows that tab. With y = 80 and height 250 the panels end at 330,
         ' inside the 380 form height.
-        For Rching = 0 To fraTab.Count - 1
-            myPic = fraTab.Item(Rching)
+        For index = 0 To fraTab.Count - 1
+            myPic = fraTab.Item(index)
             myPic.SetBounds(12, 80, 535, 250)
             myPic = Nothing
-        Next Rching
+        Next index
 
         fraTab.Item(TabStrip1.SelectedItem.Index - 1).BringToFront()
 
@@ -284,11 +284,11 @@ Partial Friend Class frmStrucControl
                         ' Combo items are matched on their first 12 characters, trimmed, against
                         ' s4WBStrID. The last match wins; with no match, the first structure stays
                         ' selected.
-                        For Rching = 0 To .Items.Count - 1
-                            If Trim(Mid(VB6.GetItemString(FourWBCombo, Rching), 1, 12)) = Trim(s4WBStrID) Then
-                                .SelectedIndex = Rching
+                        For index = 0 To .Items.Count - 1
+                            If Trim(Mid(VB6.GetItemString(FourWBCombo, index), 1, 12)) = Trim(s4WBStrID) Then
+                                .SelectedIndex = index
                             End If
-                        Next Rching
+                        Next index
                     End With
 
                 Case Else

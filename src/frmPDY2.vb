@@ -335,9 +335,9 @@ Friend Class frmPDY2
         With dttbl
             ' The station's existing rows are deleted and then the whole grid is written back,
             ' rather than updating cells one at a time.
-            Dim selectedCondoRow() As DataRow = .Select("id = '" & Trim(frmClimInfo_Alternative.ListView1.SelectedItems(0).SubItems(1).Text) & "'")
+            Dim selectedStationRows() As DataRow = .Select("id = '" & Trim(frmClimInfo_Alternative.ListView1.SelectedItems(0).SubItems(1).Text) & "'")
             Dim row As DataRow
-            For Each row In selectedCondoRow
+            For Each row In selectedStationRows
                 row.Delete()
             Next
         End With

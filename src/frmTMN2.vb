@@ -244,8 +244,8 @@ Partial Friend Class frmTMN2
   End Sub
 
   Public Sub mnuGraph_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGraph.Click
-    Dim Name As String
-    Dim Name2 As String
+    Dim yAxisTitle As String
+    Dim xAxisTitle As String
 
     ' Validate commits the current cell edit through CellValidating and fails while that cell
     ' holds an invalid value.
@@ -253,9 +253,9 @@ Partial Friend Class frmTMN2
       Exit Sub
     End If
 
-    Name = "Temperature (deg F)"
-    Name2 = "Date"
-    CreateExcelChartFromDailyClimateDataDataGridView(dgv_daily_values, "DailyClimateDataChart.xlt", Name2, Name, Label1.Text)
+    yAxisTitle = "Temperature (deg F)"
+    xAxisTitle = "Date"
+    CreateExcelChartFromDailyClimateDataDataGridView(dgv_daily_values, "DailyClimateDataChart.xlt", xAxisTitle, yAxisTitle, Label1.Text)
   End Sub
   Public Sub mnuInputFileInfo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuInputFileInfo.Click
     InpFile1 = tmnfile
@@ -516,15 +516,15 @@ Partial Friend Class frmTMN2
 
   End Sub
   Private Sub CheckTemperature(ByVal newValue As DataGridViewCellValidatingEventArgs)
-    Dim vpd As Single
+    Dim temperature As Single
 
-    vpd = 0.0
+    temperature = 0.0
 
     ' Confirm that the new value is a number.  If so, set the cell value
     If String.IsNullOrEmpty(newValue.FormattedValue.ToString()) Then
       NotifyUserAndForceRedo("Please enter a temperature value", newValue)
-    ElseIf Single.TryParse(newValue.FormattedValue.ToString(), vpd) Then
-      If Not check_value(vpd) Then
+    ElseIf Single.TryParse(newValue.FormattedValue.ToString(), temperature) Then
+      If Not check_value(temperature) Then
         NotifyUserAndForceRedo("Daily min temperature (deg F) must be a number between -150 and 150.", newValue)
       End If
     Else

@@ -17,7 +17,7 @@ Partial Friend Class frmWBSum_New
 		Dim Unit As Short
 		Dim StartYear, EndYear, EndMonth, CurrYear, RowIndex, ColIndex, Rindex, NanCount As Short
 		Dim StringA, StringB, StringC, StrValue As String
-		Dim ValueArray(12), NegativeOne, NegativeIndex, PosIndex, PositiveOne, Value As Single
+		Dim ValueArray(12), NegativeOne, MissingValue, PosIndex, PositiveOne, Value As Single
 		Dim i, tempmin, tempmax, CurrMonth As Integer
 		Dim t, n As Short
 		Dim TimeStepBeginMonthID(), TimeStepEndMonthID() As Integer
@@ -109,7 +109,7 @@ Partial Friend Class frmWBSum_New
 		
 		' -999 marks a missing value. Such months add to no sum or count, and any cell with no
 		' valid months prints -999.
-		NegativeIndex = -999
+		MissingValue = -999
 		'Start writing CCR file
 		
 		Unit = FreeFile
@@ -219,7 +219,7 @@ Partial Friend Class frmWBSum_New
 					Print(Unit, Space(WidthD - Len(VB6.Format(varTSDataToDisplay(n, RowIndex + CurrMonth, i), StrDataValueArray))) & VB6.Format(varTSDataToDisplay(n, RowIndex + CurrMonth, i), StrDataValueArray))
 					
 					'accumulate the annual values in an array for output to the table of annual sums after the table of monthly values.
-                    If varTSDataToDisplay(n, RowIndex + CurrMonth, i) <> NegativeIndex Then
+                    If varTSDataToDisplay(n, RowIndex + CurrMonth, i) <> MissingValue Then
                         ' Annual columns are stored newest-first: index = EndYearInt - CurrYear +
                         ' 1. For 2000-2005, 2005 goes to index 1 and 2000 to index 6. The totals
                         ' table reads with the same expression, so any change must be made in both
@@ -254,20 +254,20 @@ Partial Friend Class frmWBSum_New
                 Select Case AnnualStatArray(n).ToLower()
                     Case "total"
                         If AnnualPointsArray(n, EndYearInt - CurrYear + 1) = 0 Then
-                            TempValue = NegativeIndex
+                            TempValue = MissingValue
                         Else
                             TempValue = AnnualOutputArray(n, EndYearInt - CurrYear + 1)
                         End If
                     Case "average"
                         If AnnualPointsArray(n, EndYearInt - CurrYear + 1) = 0 Then
-                            TempValue = NegativeIndex
+                            TempValue = MissingValue
                         Else
                             TempValue = AnnualOutputArray(n, EndYearInt - CurrYear + 1) / AnnualPointsArray(n, EndYearInt - CurrYear + 1)
                         End If
 
                     Case Else
                         If AnnualPointsArray(n, EndYearInt - CurrYear + 1) = 0 Then
-                            TempValue = NegativeIndex
+                            TempValue = MissingValue
                         Else
                             TempValue = AnnualOutputArray(n, EndYearInt - CurrYear + 1)
                         End If
@@ -291,7 +291,7 @@ Partial Friend Class frmWBSum_New
             Print(Unit, VB.Left(Trim(cStrIDToDisplay(t, i)) & "(" & Trim(cStrNameToDisplay(t, i)) & ")", WidthA) & Space(WidthA - Len(VB.Left(Trim(cStrIDToDisplay(t, i)) & "(" & Trim(cStrNameToDisplay(t, i)) & ")", WidthA))) & Space(WidthB) & Space(WidthC - Len(CurrMonth.ToString("##"))) & CurrMonth.ToString("##"))
             For n = 1 To NumDataViewRecords
                 If MonthlyPointsArray(n, CurrMonth) = 0 Then
-                    TempValue = NegativeIndex
+                    TempValue = MissingValue
                 Else
                     ' Each calendar month is averaged over the years that have a value for it.
                     ' Missing years are left out of both the sum and the count.

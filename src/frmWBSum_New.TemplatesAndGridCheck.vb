@@ -280,7 +280,7 @@ Partial Friend Class frmWBSum_New
         Dim curField As Short
         Dim bFieldFound As Boolean
         Dim bStructureFound As Boolean
-        Dim curStruture As Short ' current structure number
+        Dim curStructure As Short ' current structure number
         Dim abbrvFieldName As String
 
         ' Check the Data view options to assure they are valid for creating a report
@@ -299,7 +299,7 @@ Partial Friend Class frmWBSum_New
         NumStrFldFileTuplesToDisplayTotal = 0
         NumFieldsToDisplayTotal = 0
         NumStructuresToDisplayTotal = 0
-        curStruture = 0
+        curStructure = 0
         bNonNumericField = False
 
 
@@ -351,7 +351,7 @@ Partial Friend Class frmWBSum_New
 
                 ' Make sure structure name not repeated
                 bStructureFound = True
-                For curField = 1 To curStruture
+                For curField = 1 To curStructure
                     If cStrNameList(curField) = .TextMatrix(curRow, 2) Then
                         bStructureFound = False
                     End If
@@ -361,8 +361,8 @@ Partial Friend Class frmWBSum_New
                 '   then keep track of it and count it once.
                 If bStructureFound Then
                     NumStructuresToDisplayTotal = NumStructuresToDisplayTotal + NumStr
-                    curStruture = curStruture + 1
-                    cStrNameList(curStruture) = .TextMatrix(curRow, 2)
+                    curStructure = curStructure + 1
+                    cStrNameList(curStructure) = .TextMatrix(curRow, 2)
                 End If
 
                 abbrvFieldName = LCase(Trim(DataViewOptionsFlexGrid.TextMatrix(curRow, 4)))

@@ -594,7 +594,7 @@ Friend Class initfm
     Public Sub mnuRunSimulation_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuRunSimulation.Click
         Dim installation_path As String
         Dim frm As System.Windows.Forms.Form
-        Dim symlogpath As String
+        Dim modelCommand As String
         ' For ioption 2 the model does not ask for crop distribution data.
         If ioption <> 2 Then
             If cdsfile = "" Then
@@ -625,12 +625,12 @@ Friend Class initfm
         ' there. The command is "<install folder>\statecu.exe <scenario>".
         My.Computer.FileSystem.CurrentDirectory = datapath
         installation_path = My.Application.Info.DirectoryPath
-        symlogpath = installation_path + "\statecu.exe " + scenario
+        modelCommand = installation_path + "\statecu.exe " + scenario
 
         ' This must be set before Shell. Waiting on Shell blocks this thread until the model
         ' exits, and the repaint after it checks the log.
         irun = 1
-        Dim retval As Integer = Shell(symlogpath, 1, True)
+        Dim retval As Integer = Shell(modelCommand, 1, True)
         ' A model run that shows no window of its own leaves nothing to repaint, so ask for it.
         Me.Invalidate()
     End Sub
