@@ -159,7 +159,7 @@ Module Module2
 ' Normal completion also falls through to here. Err.Number is then 0, so nothing is shown. Error
 ' 32755 ends quietly, and any other error shows its description.
 ErrorHandler:
-        If Err.Number = 32755 Then Exit Sub
+        If Err.Number = cdlCancel Then Exit Sub
         If Err.Number > 0 Then
             MsgBox("Error - " & Err.Description)
         End If
@@ -208,7 +208,7 @@ ErrorHandler:
         PrintLine(1, "# ---------------------------")
         FileOpen(2, temporary_file, OpenMode.Input)
 ErrorHandler:
-        If Err.Number = 32755 Then Exit Sub
+        If Err.Number = cdlCancel Then Exit Sub
         If Err.Number > 0 Then
             MsgBox("Error - " & Err.Description)
         End If

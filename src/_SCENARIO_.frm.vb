@@ -466,7 +466,7 @@ Partial Friend Class frmStrucControl
 WinLoadErr:
         ' Any error ends the load at the step that failed. Settings already applied stay on the
         ' form.
-        If Err.Number = 32755 Then
+        If Err.Number = cdlCancel Then
             'User hit Cancel button - do nothing
         ElseIf Err.Number > 0 Then
             MsgBox("Error - " & Err.Description)
@@ -616,7 +616,7 @@ WinLoadErr:
         Exit Sub
 
 WinLoadErr:
-        If Err.Number = 32755 Then
+        If Err.Number = cdlCancel Then
             'User hit Cancel button - do nothing
         ElseIf Err.Number > 0 Then
             MsgBox("Error - " & Err.Description)

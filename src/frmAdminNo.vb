@@ -73,7 +73,7 @@ Friend Class frmAdminNo
         Exit Sub
 mnuSave_Click_Error:
 
-        If Err.Number = 32755 Then
+        If Err.Number = cdlCancel Then
             'UPGRADE_WARNING: Exit Sub has been added to prevent automatic execution of the procedure. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="F184AC8A-5202-4802-819D-FC720BF1FC13"'
             Exit Sub
         ElseIf Err.Number > 0 Then
@@ -103,7 +103,7 @@ mnuSave_Click_Error:
                 Dim result As DialogResult = .ShowDialog()
                 If result = DialogResult.Cancel Then
                     'UPGRADE_WARNING: Exit Sub has been added to prevent automatic execution of the procedure. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="F184AC8A-5202-4802-819D-FC720BF1FC13"'
-                    If Err.Number = 32755 Then Exit Sub
+                    If Err.Number = cdlCancel Then Exit Sub
                     If Err.Number > 0 Then
                         MsgBox(Err.Description)
                     End If
@@ -144,7 +144,7 @@ a:
                 Dim result As DialogResult = .ShowDialog()
                 If result = DialogResult.Cancel Then
                     'UPGRADE_WARNING: Exit Sub has been added to prevent automatic execution of the procedure. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="F184AC8A-5202-4802-819D-FC720BF1FC13"'
-                    If Err.Number = 32755 Then Exit Sub
+                    If Err.Number = cdlCancel Then Exit Sub
                     If Err.Number > 0 Then
                         MsgBox(Err.Description)
                     End If
@@ -186,7 +186,7 @@ b:
         Exit Sub
 mnuSaveAs_Click_Error:
 
-        If Err.Number = 32755 Then
+        If Err.Number = cdlCancel Then
             'UPGRADE_WARNING: Exit Sub has been added to prevent automatic execution of the procedure. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="F184AC8A-5202-4802-819D-FC720BF1FC13"'
             Exit Sub
         ElseIf Err.Number > 0 Then

@@ -465,7 +465,7 @@ Friend Class frmClimControl
 error_Renamed: 
 		FileClose(1, 2)
 		' Error 32755 ends quietly. Any other error is shown, and the form stays open.
-		If Err.Number = 32755 Then Exit Sub
+		If Err.Number = cdlCancel Then Exit Sub
 		If Err.Number > 0 Then MsgBox("Error - " & Err.Description)
 	End Sub
 	
@@ -580,7 +580,7 @@ TryAgain:
 		intReturn = CommonDialog1Save.ShowDialog()
 		' On cancel, Err is normally 0 and the method just exits.
 		If intReturn = Windows.Forms.DialogResult.Cancel Then
-			If Err.Number = 32755 Then Exit Sub
+			If Err.Number = cdlCancel Then Exit Sub
 			If Err.Number > 0 Then MsgBox("Error - " & Err.Description)
 			Exit Sub
 		End If
@@ -606,7 +606,7 @@ TryAgain:
 		Me.Close()
 		Exit Sub
 error_Renamed: 
-		If Err.Number = 32755 Then Exit Sub
+		If Err.Number = cdlCancel Then Exit Sub
 		If Err.Number > 0 Then MsgBox("Error - " & Err.Description)
 	End Sub
 	

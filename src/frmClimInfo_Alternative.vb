@@ -585,7 +585,7 @@ Friend Class frmClimInfo_Alternative
 ErrorHandler: 
 		' Error 32755 is treated as a cancel and exits silently. Any other error is shown in a
 		' message box.
-		If Err.Number = 32755 Then
+		If Err.Number = cdlCancel Then
 			Exit Sub
 			'User cancelled
 		ElseIf Err.Number > 0 Then 
@@ -1159,7 +1159,7 @@ ErrorHandler:
 		Exit Sub
 		
 ErrHandler: 
-		If Err.Number = 32755 Then
+		If Err.Number = cdlCancel Then
 			Exit Sub
 			'User pressed Cancel
 		ElseIf Err.Number > 0 Then 
@@ -1397,7 +1397,7 @@ ErrHandler:
 		Exit Sub
 		
 ErrHandler: 
-		If Err.Number = 32755 Then
+		If Err.Number = cdlCancel Then
 			Exit Sub
 			'User pressed cancel
 		ElseIf Err.Number > 0 Then 
@@ -1437,7 +1437,7 @@ ErrHandler:
 					DialogResult = CommonDialog1Save.ShowDialog
 					If DialogResult = Windows.Forms.DialogResult.Cancel Then
 						ExitFlagCreateClimateStationFile = False
-                        If Err.Number() = 32755 Then
+                        If Err.Number() = cdlCancel Then
 							'User cancelled
 							ExitFlagCreateClimateStationFile = False
 							Exit Sub
@@ -1522,7 +1522,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler: 
-        If Err.Number() = 32755 Then
+        If Err.Number() = cdlCancel Then
             'User cancelled
             ExitFlagCreateClimateStationFile = False
             Exit Sub
@@ -1564,7 +1564,7 @@ ErrHandler:
 					DialogResult = CommonDialog1Save.ShowDialog
 					If DialogResult = Windows.Forms.DialogResult.Cancel Then
 						ExitFlagCreateStructureFile = False
-						If Err.Number() = 32755 Then
+						If Err.Number() = cdlCancel Then
 							'user cancelled
 							ExitFlagCreateStructureFile = False
 							Exit Sub
@@ -1641,7 +1641,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler: 
-        If Err.Number() = 32755 Then
+        If Err.Number() = cdlCancel Then
 			'user cancelled
 			ExitFlagCreateStructureFile = False
             Exit Sub

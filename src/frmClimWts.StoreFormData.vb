@@ -578,7 +578,7 @@ ErrHandler:
         ' Error 32755 (the common-dialog Cancel code) exits silently. Any other error is shown to
         ' the user. Either way the function returns False, and the station arrays may already be
         ' partly updated.
-        If Err.Number = 32755 Then
+        If Err.Number = cdlCancel Then
             Exit Function
         ElseIf Err.Number > 0 Then
             MyMsgBoxPrompt = Err.Description

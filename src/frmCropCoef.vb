@@ -162,7 +162,7 @@ Friend Class frmCropCoef
 ' Also reached by normal fall-through. Err.Number is 0 then, so no message shows. Error 32755 is
 ' passed over silently.
 L0:
-        If Err.Number = 32755 Then Exit Sub
+        If Err.Number = cdlCancel Then Exit Sub
         If Err.Number > 0 Then
             MsgBox("Error - " + Err.Description)
         End If
@@ -189,7 +189,7 @@ L1:
                 inpvalue = CommonDialog1Save.ShowDialog()
 
                 If inpvalue = Windows.Forms.DialogResult.Cancel Then
-                    If Err.Number = 32755 Then Exit Sub
+                    If Err.Number = cdlCancel Then Exit Sub
                     If Err.Number > 0 Then
                         MsgBox("Error - " + Err.Description)
                     End If
@@ -239,7 +239,7 @@ L2:
                 inpvalue = CommonDialog1Save.ShowDialog()
 
                 If inpvalue = Windows.Forms.DialogResult.Cancel Then
-                    If Err.Number = 32755 Then Exit Sub
+                    If Err.Number = cdlCancel Then Exit Sub
                     If Err.Number > 0 Then
                         MsgBox("Error - " + Err.Description)
                     End If
@@ -265,7 +265,7 @@ L2:
                 Newcrop.Close()
         End Select
 L0:
-        If Err.Number = 32755 Then Exit Sub
+        If Err.Number = cdlCancel Then Exit Sub
         If Err.Number > 0 Then
             MsgBox("Error - " + Err.Description)
         End If

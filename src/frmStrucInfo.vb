@@ -291,7 +291,7 @@ Friend Class frmStrucInfo
 ' The normal path falls through to here with Err.Number 0, so no message appears. Error 32755
 ' exits silently.
 ErrHandler:
-        If Err().Number = 32755 Then Exit Sub
+        If Err().Number = cdlCancel Then Exit Sub
             If Err.Number > 0 Then
                 MsgBox(Err().Description)
             End If
@@ -349,7 +349,7 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
-        If Err().Number = 32755 Then Exit Sub
+        If Err().Number = cdlCancel Then Exit Sub
             If Err.Number > 0 Then
                 MsgBox("Error - " & vb.Err().Description)
             End If
@@ -432,7 +432,7 @@ ErrHandler:
 
 ErrHandler: 'UPGRADE_WARNING: Return has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
         ' Closes both file numbers before leaving on error 32755.
-        If Err().Number = 32755 Then
+        If Err().Number = cdlCancel Then
             FileClose(1)
             FileClose(2)
 
