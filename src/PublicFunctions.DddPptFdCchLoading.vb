@@ -718,7 +718,7 @@ Partial Module PublicFunctions
         myoptionRows = StateCUDataSet.Tables("wizard_options_selected").Select("name = 'scenario_type'")
 
         'If custom crop pattern need to convert the crop_acres to fraction to match format specifications standard file type
-        If myoptionRows(0)("value_int16") = 0 Then
+        If myoptionRows(0)("value_int16") = ScenarioTypes.climateStation Then
             For Each myDataRow In StateCUDataSet.Tables("wizard_crop_list").Select("select_crop")
                 ' This changes wizard_crop_list itself, so after the call the selected crops
                 ' hold fractions rather than acres. With the total set to 1, the fraction

@@ -231,7 +231,7 @@ Partial Module PublicFunctions
 
         ' Scenario type 0 writes only the three climate-station flags. Any other value writes the
         ' full structure-scenario block.
-        If myScenarioTypeRows(0).Item("value_int16") = 0 Then
+        If myScenarioTypeRows(0).Item("value_int16") = ScenarioTypes.climateStation Then
             myStreamWriter.WriteLine("0                      - iclim = 0, climate station scenario (unit CU), 1, structure scenario")
             myStreamWriter.WriteLine("0                      - isuply - water supply option (0=none (PCU only), 1=water supply limited by structure, 2=water rights considered, 4=ground water)")
             myStreamWriter.WriteLine("1                      - sout - type of input summary (*.sum) output file (0 = basic, 1 = detailed)")

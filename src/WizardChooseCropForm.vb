@@ -45,7 +45,7 @@ Public Class WizardChooseCropForm
         ' A scenario_type of 0 is the climate station case, where entries are percentages of a 1
         ' acre parcel and must total exactly 100 (for example 60 + 40). The other type takes any
         ' positive acreage total.
-        If myRowArr(0).Item("value_int16") = 0 Then
+        If myRowArr(0).Item("value_int16") = ScenarioTypes.climateStation Then
             If Not crop_acres_total = 100 Then
                 MsgBox("Crop percentages must add to 100%.  Adjust the percentages of the selected crops.")
                 Exit Sub
@@ -165,7 +165,7 @@ Public Class WizardChooseCropForm
 
         'determine if the scenario is a normal or errors vs actual
         myRowArr = StateCUDataSet.Tables("wizard_options_selected").Select("name = 'scenario_type'")
-        If myRowArr(0).Item("value_int16") = 0 Then
+        If myRowArr(0).Item("value_int16") = ScenarioTypes.climateStation Then
             'not an errors vs actual
             bool_cli_scen = True
             Me.Label2.Visible = True

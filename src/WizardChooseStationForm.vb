@@ -139,7 +139,7 @@ Partial Public Class WizardChooseStationForm
                 ' This takes the first matching row, so the Select must find one. A value of 0
                 ' skips the structure file, and Form_Load uses the same test to label this form
                 ' Step 3 instead of Step 4.
-                If scenario_type_Row(0).Item("value_int16") = 0 Then
+                If scenario_type_Row(0).Item("value_int16") = ScenarioTypes.climateStation Then
                     '.str not required
                 Else
                     'lets put those selected stations into the structures_to_climate_stations table
@@ -267,7 +267,7 @@ Partial Public Class WizardChooseStationForm
 
         'if scenario type = precip then Step 3 only else Step 4
         Dim scenario_type_Row() As DataRow = StateCUDataSet.Tables("wizard_options_selected").Select("name = 'scenario_type'")
-        If scenario_type_Row(0).Item("value_int16") = 0 Then
+        If scenario_type_Row(0).Item("value_int16") = ScenarioTypes.climateStation Then
             Me.Label1.Text = "Step 3. Select climate station(s)"
         Else
             Me.Label1.Text = "Step 4. Select climate station(s)"

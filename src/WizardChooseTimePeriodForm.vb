@@ -126,7 +126,7 @@ Public Class WizardChooseTimePeriodForm
         foundRows = StateCUDataSet.Tables("wizard_options_selected").Select("name = 'scenario_type'")
         ' Needs a scenario_type row chosen earlier in the wizard. Type 0 disables the fill
         ' options, so only "None" can be stored.
-        If (foundRows(0)("value_int16") = 0) Then
+        If (foundRows(0)("value_int16") = ScenarioTypes.climateStation) Then
             FillOptionsGroupBox.Enabled = False
             FillNoneRadioButton.Checked = True
         Else
