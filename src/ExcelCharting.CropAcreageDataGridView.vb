@@ -132,8 +132,8 @@ Partial Module ExcelCharting
             .ChartTitle.Text = strChartTitle
 
             'Set axis labels
-            .Axes(Excel.XlAxisType.xlCategory, 1).AxisTitle.Text = strXAxisLabel
-            .Axes(Excel.XlAxisType.xlValue, 1).AxisTitle.Text = strYAxisLabel1
+            .Axes(Excel.XlAxisType.xlCategory, Excel.XlAxisGroup.xlPrimary).AxisTitle.Text = strXAxisLabel
+            .Axes(Excel.XlAxisType.xlValue, Excel.XlAxisGroup.xlPrimary).AxisTitle.Text = strYAxisLabel1
 
             ' This counts down so that deleting a series does not shift the indexes still to be
             ' visited. Template series beyond the used crop count are deleted. Crops beyond the

@@ -77,13 +77,13 @@ Partial Friend Class frmWBSum_New
             ' Each structure variable record is a 1-byte type, a 4-byte length, a 24-byte name, a
             ' 4-byte report flag and a 60-byte report header.
             StrVarType(iStrVar) = ""
-            For m = 1 To 1
+            For m = 1 To ciStrVarTypeLength
                 FileGet(MyFreeFile, byteValue)
                 StrVarType(iStrVar) = StrVarType(iStrVar) & Chr(byteValue)
             Next m
             FileGet(MyFreeFile, StrVarLen(iStrVar))
             StrVarName(iStrVar) = ""
-            For m = 1 To 24
+            For m = 1 To ciStrVarNameLength
                 FileGet(MyFreeFile, byteValue)
                 StrVarName(iStrVar) = StrVarName(iStrVar) & Chr(byteValue)
             Next m
@@ -108,19 +108,19 @@ Partial Friend Class frmWBSum_New
         ' except it ends with 10 bytes of units instead of the 60-byte header.
         For iTSVar = 1 To _iTSVarLoop_
             TSVarType(iTSVar) = ""
-            For m = 1 To 1
+            For m = 1 To ciTSVarTypeLength
                 FileGet(MyFreeFile, byteValue)
                 TSVarType(iTSVar) = TSVarType(iTSVar) & Chr(byteValue)
             Next m
             FileGet(MyFreeFile, TSVarLen(iTSVar))
             TSVarName(iTSVar) = ""
-            For m = 1 To 24
+            For m = 1 To ciTSVarNameLength
                 FileGet(MyFreeFile, byteValue)
                 TSVarName(iTSVar) = TSVarName(iTSVar) & Chr(byteValue)
             Next m
             FileGet(MyFreeFile, TSVarInReport(iTSVar))
             TSVarUnits(iTSVar) = ""
-            For m = 1 To 10
+            For m = 1 To ciTSVarUnitsLength
                 FileGet(MyFreeFile, byteValue)
                 TSVarUnits(iTSVar) = TSVarUnits(iTSVar) & Chr(byteValue)
             Next m

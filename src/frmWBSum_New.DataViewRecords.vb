@@ -144,13 +144,13 @@ Partial Friend Class frmWBSum_New
         For iVar = 1 To NumStrVar
             ReadDataFileHeaderRecordProgressBar.Value = ReadDataFileHeaderRecordProgressBar.Value + 1
             StrVarType(iVar) = ""
-            For iChar = 1 To 1
+            For iChar = 1 To ciStrVarTypeLength
                 FileGet(iDataFile, byteValue)
                 StrVarType(iVar) = StrVarType(iVar) & Chr(byteValue)
             Next iChar
             FileGet(iDataFile, StrVarLen(iVar))
             StrVarName(iVar) = ""
-            For iChar = 1 To 24
+            For iChar = 1 To ciStrVarNameLength
                 FileGet(iDataFile, byteValue)
                 StrVarName(iVar) = StrVarName(iVar) & Chr(byteValue)
             Next iChar
@@ -174,19 +174,19 @@ Partial Friend Class frmWBSum_New
         For iVar = 1 To NumTSVar
             ReadDataFileHeaderRecordProgressBar.Value = ReadDataFileHeaderRecordProgressBar.Value + 1
             TSVarType(iVar) = ""
-            For iChar = 1 To 1
+            For iChar = 1 To ciTSVarTypeLength
                 FileGet(iDataFile, byteValue)
                 TSVarType(iVar) = TSVarType(iVar) & Chr(byteValue)
             Next iChar
             FileGet(iDataFile, TSVarLen(iVar))
             TSVarName(iVar) = ""
-            For iChar = 1 To 24
+            For iChar = 1 To ciTSVarNameLength
                 FileGet(iDataFile, byteValue)
                 TSVarName(iVar) = TSVarName(iVar) & Chr(byteValue)
             Next iChar
             FileGet(iDataFile, TSVarInReport(iVar))
             TSVarUnits(iVar) = ""
-            For iChar = 1 To 10
+            For iChar = 1 To ciTSVarUnitsLength
                 FileGet(iDataFile, byteValue)
                 TSVarUnits(iVar) = TSVarUnits(iVar) & Chr(byteValue)
             Next iChar
@@ -588,7 +588,7 @@ Partial Friend Class frmWBSum_New
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
         If DirtyFlag = True Then
-            If UnloadMode > 0 Then
+            If UnloadMode > CloseReason.None Then
                 MyMsgBoxPrompt = "Warning: You will lose any unsaved changes to the created records.  Are you sure you want to close this window?"
             Else
                 MyMsgBoxPrompt = "Warning: You will lose any unsaved changes to the created records.  Are you sure you want to close this window?"

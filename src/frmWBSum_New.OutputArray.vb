@@ -103,14 +103,14 @@ Partial Friend Class frmWBSum_New
                         ' length, a 24-byte name, an Integer report flag and a
                         ' ciStrVarReportHeaderLength-byte header. Names keep their padding.
                         StrVarType(iStrVar) = ""
-                        For j = 1 To 1
+                        For j = 1 To ciStrVarTypeLength
                             FileGet(iFileNumber, byteValue)
                             StrVarType(iStrVar) = StrVarType(iStrVar) & Chr(byteValue)
                         Next j
                         FileGet(iFileNumber, StrVarLen(iStrVar))
 
                         StrVarName(iStrVar) = ""
-                        For j = 1 To 24
+                        For j = 1 To ciStrVarNameLength
                             FileGet(iFileNumber, byteValue)
                             StrVarName(iStrVar) = StrVarName(iStrVar) & Chr(byteValue)
                         Next j
@@ -142,21 +142,21 @@ Partial Friend Class frmWBSum_New
                         ' Each definition is a 1-byte type, an Integer length, a 24-byte name, an
                         ' Integer report flag and 10 bytes of units.
                         TSVarType(iTSVar) = ""
-                        For j = 1 To 1
+                        For j = 1 To ciTSVarTypeLength
                             FileGet(iFileNumber, byteValue)
                             TSVarType(iTSVar) = TSVarType(iTSVar) & Chr(byteValue)
                         Next j
                         FileGet(iFileNumber, TSVarLen(iTSVar))
 
                         TSVarName(iTSVar) = ""
-                        For j = 1 To 24
+                        For j = 1 To ciTSVarNameLength
                             FileGet(iFileNumber, byteValue)
                             TSVarName(iTSVar) = TSVarName(iTSVar) & Chr(byteValue)
                         Next j
                         FileGet(iFileNumber, TSVarInReport(iTSVar)) 'variable to specify if needed for summary = true, false
 
                         TSVarUnits(iTSVar) = ""
-                        For j = 1 To 10
+                        For j = 1 To ciTSVarUnitsLength
                             FileGet(iFileNumber, byteValue)
                             TSVarUnits(iTSVar) = TSVarUnits(iTSVar) & Chr(byteValue)
                         Next j

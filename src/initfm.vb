@@ -31,7 +31,7 @@ Friend Class initfm
         End Try
         ' Both warning branches show the same text, so the close reason does not change the
         ' prompt.
-        If (UnloadMode > 0) And (ActiveFrms > 1) Then
+        If (UnloadMode > CloseReason.None) And (ActiveFrms > 1) Then
             MyMsgBoxTitle = "Warning!"
             MyMsgBoxPrompt = "The system indicates that some forms may still be open. To avoid losing data, close all forms and save data before exiting StateCU.  Are you sure you want to exit StateCUI?"
         ElseIf (ActiveFrms > 1) Then
@@ -630,7 +630,7 @@ Friend Class initfm
         ' This must be set before Shell. Waiting on Shell blocks this thread until the model
         ' exits, and the repaint after it checks the log.
         irun = 1
-        Dim retval As Integer = Shell(modelCommand, 1, True)
+        Dim retval As Integer = Shell(modelCommand, AppWinStyle.NormalFocus, True)
         ' A model run that shows no window of its own leaves nothing to repaint, so ask for it.
         Me.Invalidate()
     End Sub

@@ -40,7 +40,7 @@ Module misc
                         If System.IO.Path.DirectorySeparatorChar = "/" Then TextFileName = Replace(TextFileName, "\", "/")
                         ' The file name is quoted so a path with spaces stays one argument. Style
                         ' 1 opens a normal window with focus.
-                        Dim x As Integer = Shell(ExternalTextEditorCommandString & " " & """" & TextFileName & """", 1)
+                        Dim x As Integer = Shell(ExternalTextEditorCommandString & " " & """" & TextFileName & """", AppWinStyle.NormalFocus)
                     End If
                 End If
             End If
