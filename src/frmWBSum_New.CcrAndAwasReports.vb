@@ -343,7 +343,7 @@ CancelPressed:
 			Exit Sub
 		End If
 
-        If NumStrFldFileTuplesToDisplayTotal > 100 Then
+        If NumStrFldFileTuplesToDisplayTotal > MaxNumStrAWAS Then
             Exit Sub
         End If
 

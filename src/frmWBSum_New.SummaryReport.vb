@@ -51,7 +51,7 @@ Partial Friend Class frmWBSum_New
 
         ' Nothing is written or opened when there is nothing to show or more than 100 series.
         If NumStrFldFileTuplesToDisplayTotal = 0 Then Exit Sub
-        If NumStrFldFileTuplesToDisplayTotal > 100 Then Exit Sub
+        If NumStrFldFileTuplesToDisplayTotal > MaxNumStrSummary Then Exit Sub
 
         ' The report always goes to the same file beside the executable, so each run replaces the
         ' previous report.
