@@ -80,7 +80,7 @@ Partial Module ExcelCharting
 		For iRowLoop = 1 To MSFlexGridtoChart.Rows - 1
 			' Column 0 holds the year. It is stored as 1 January of that year so the chart's X
 			' values are dates.
-			ListDatesStringArray(iRowLoop - 1, 0) = DateSerial(CInt(MSFlexGridtoChart.TextMatrix(CInt(CDbl(iRowLoop)), 0)), 1, 1)
+			ListDatesStringArray(iRowLoop - 1, 0) = DateSerial(CInt(MSFlexGridtoChart.TextMatrix(iRowLoop, 0)), 1, 1)
 		Next iRowLoop
 		
 		'Dump chart title and data listing
@@ -106,7 +106,7 @@ Partial Module ExcelCharting
 				iNumberOfSeries = iNumberOfSeries + 1
 				For iRowLoop = 1 To MSFlexGridtoChart.Rows - 1
 					ListDataStringArray(iRowLoop - 1, 0) = 0
-					ListDataStringArray(iRowLoop - 1, 0) = CSng(MSFlexGridtoChart.TextMatrix(CInt(CDbl(iRowLoop)), iColLoop))
+					ListDataStringArray(iRowLoop - 1, 0) = CSng(MSFlexGridtoChart.TextMatrix(iRowLoop, iColLoop))
 				Next iRowLoop
 				
 				'Dump station and output results with column headers

@@ -88,7 +88,7 @@ Partial Module ExcelCharting
                 ' -2, which is October 1999, and slot 13 gives October 2000. For a calendar year,
                 ' slot 13 gives January 2001.
                 dtmColumnData(iRowCount - 1, 0) = DateSerial(CInt(MSFlexGridtoChart.TextMatrix(1, 0)), iRowCount - iWaterMonthAdd, 1)
-                fFlowData(iRowCount - 1, 0) = CSng(MSFlexGridtoChart.TextMatrix(CShort(iYear), CShort(iMonth)))
+                fFlowData(iRowCount - 1, 0) = CSng(MSFlexGridtoChart.TextMatrix(iYear, iMonth))
             Next iMonth
         Next iYear
 

@@ -91,7 +91,7 @@ Partial Module PublicFunctions
                                                 ' If ChangeType throws, for example on a null
                                                 ' ValueType, the Catch skips the cell and it is not
                                                 ' counted.
-                                                .Value = System.Convert.ChangeType(CType(CSVvalueSng, Single), CType(.ValueType, Type))
+                                                .Value = System.Convert.ChangeType(CSVvalueSng, .ValueType)
                                                 intReturnCode = intReturnCode + 1
                                             End If
                                         End With
@@ -301,7 +301,7 @@ Partial Module PublicFunctions
                                                                     ' 3.5 becomes 4. A throw here ends the rest of this
                                                                     ' CSV row, while the cells already written stay
                                                                     ' written.
-                                                                    MyDataGridView.Item(intTmpColInt, intTmpRowInt).Value = System.Convert.ChangeType(CType(sngTmp, Single), CType(MyDataGridView.Item(intTmpColInt, intTmpRowInt).ValueType, Type))
+                                                                    MyDataGridView.Item(intTmpColInt, intTmpRowInt).Value = System.Convert.ChangeType(sngTmp, MyDataGridView.Item(intTmpColInt, intTmpRowInt).ValueType)
                                                                     intReturnCode = intReturnCode + 1
                                                                 End If
                                                             Else
@@ -429,7 +429,7 @@ Partial Module PublicFunctions
                                                 ' The value is written into every selected editable
                                                 ' cell. A throw skips the cell without counting it,
                                                 ' and no selection returns 0 silently.
-                                                .Value = System.Convert.ChangeType(CSVInteger, CType(.ValueType, Type))
+                                                .Value = System.Convert.ChangeType(CSVInteger, .ValueType)
                                                 intReturnCode = intReturnCode + 1
                                             End If
                                         End With
@@ -617,7 +617,7 @@ Partial Module PublicFunctions
                                                                 '   Make sure grid column is valid, i.e., don't paste past right edge of grid
                                                                 intTmpColInt = intUpperLeftGridColInt + index4
                                                                 If Not (MyDataGridView.Item(intTmpColInt, intTmpRowInt).ReadOnly) Then
-                                                                    MyDataGridView.Item(intTmpColInt, intTmpRowInt).Value = System.Convert.ChangeType(intTmp, CType(MyDataGridView.Item(intTmpColInt, intTmpRowInt).ValueType, Type))
+                                                                    MyDataGridView.Item(intTmpColInt, intTmpRowInt).Value = System.Convert.ChangeType(intTmp, MyDataGridView.Item(intTmpColInt, intTmpRowInt).ValueType)
                                                                     intReturnCode = intReturnCode + 1
                                                                 End If
                                                             Else

@@ -383,7 +383,7 @@ Partial Friend Class frmClimWts
         ' empty, Combo3's station is stored as entry 2, so entry numbers need not match combo
         ' numbers.
         NumWts(StrPos) = 0
-        ClearWtdClimID(CShort(StrPos))
+        ClearWtdClimID(StrPos)
         If Combo1.Text <> "" Then
             NumWts(StrPos) = NumWts(StrPos) + 1
             ' Keeps the first 12 characters of the combo text, the same width the ID is padded to
