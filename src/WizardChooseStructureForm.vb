@@ -100,16 +100,13 @@ Public Class WizardChooseStructureForm
             ' Otherwise the diversion-type dialog opens modally for this WDID, and only an OK
             ' result continues. Any other result closes this form with Cancel, and FormClosed
             ' turns that into WizardExitEarly.
-            Dim divtotalornot As Boolean = RadioButton1.Checked
-            If divtotalornot = True Then
+            If RadioButton1.Checked Then
                 ' DialogResult is set to OK before Close so that the FormClosed handler does not
                 ' call WizardExitEarly.
                 WizardChooseCropForm.Show()
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
             Else
-                Dim DiversionTypesRowIndex As Integer = 0
-                DiversionTypesRowIndex = DiversionTypesRowIndex + 1
                 Dim DiversionTypeSelectionFormObject = New StructureDiversionTypesSelectionForm()
                 DiversionTypeSelectionFormObject.WDID = DatagridrowHoldstring.Cells("WDID").Value
                 If DiversionTypeSelectionFormObject.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -16,7 +16,6 @@ Friend Class frmClimInfo_Alternative
 	
 	Private Sub frmClimInfo_Alternative_FormClosing(ByVal eventSender As Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 		Dim Cancel As Boolean = eventArgs.Cancel
-		Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 		Dim f As System.Windows.Forms.Form
         Dim flgFnd, SetFocusForm As Boolean
 		Dim S, S1 As String

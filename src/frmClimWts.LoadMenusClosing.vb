@@ -94,7 +94,6 @@ Partial Friend Class frmClimWts
     End Function
     Private Sub frmClimWts_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         ' Flags 1 and 2 are left as set, so closing after Save or Save As does not prompt again.
         Select Case ExitFlagfrmClimWts
             Case 99

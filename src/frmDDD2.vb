@@ -341,7 +341,6 @@ Friend Class frmDDD2
         LoadingData.Cursor = Cursors.Default
         LoadingData.Close()
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim CloseReason As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         eventArgs.Cancel = Cancel
     End Sub
 

@@ -136,11 +136,9 @@ Friend Class frmDailyProcessing
 
         'Set TMPiwrad tmpidaily
         Dim TMPiwradDouble As Double = 0
-        Dim tr2 As Boolean
         ' A stored number that does not parse or lies outside 0 to 99999 becomes 99999.00000; 12.5
         ' becomes 12.50000.
-        tr2 = Double.TryParse(TMPiwrad, TMPiwradDouble)
-        If tr2 Then
+        If Double.TryParse(TMPiwrad, TMPiwradDouble) Then
             If TMPiwradDouble >= 0 AndAlso TMPiwradDouble <= 99999 Then
                 TMPiwrad = TMPiwradDouble.ToString("#####0.00000")
             Else

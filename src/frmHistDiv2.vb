@@ -591,7 +591,6 @@ Friend Class frmHistDiv2
         LoadingData.Close()
 
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         eventArgs.Cancel = Cancel
     End Sub
 

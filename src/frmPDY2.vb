@@ -382,7 +382,6 @@ Friend Class frmPDY2
     ''' <remarks></remarks>
     Private Sub frmPDY2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         If dirty_flag Then
             Dim dialog_result As Windows.Forms.DialogResult
             dialog_result = MessageBox.Show("Some values have been changed.  Do you want to save the changes before exiting?", "StateCU", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)

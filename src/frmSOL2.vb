@@ -335,7 +335,6 @@ Friend Class frmSOL2
         dt.Clear()
 
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         eventArgs.Cancel = Cancel
 
     End Sub

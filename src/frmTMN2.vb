@@ -347,7 +347,6 @@ Partial Friend Class frmTMN2
   Private Sub frmTMN2_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
     Dim eventArgsCancel As Boolean = eventArgs.Cancel
-    Dim eventArgsCloseReason As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
     Dim x As DialogResult
 

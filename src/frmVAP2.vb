@@ -344,7 +344,6 @@ Friend Class frmVAP2
         dt.Clear()
 
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         eventArgs.Cancel = Cancel
     End Sub
     Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click

@@ -328,7 +328,6 @@ Friend Class frmWND2
         ' Cancel is read and written back unchanged, so closing is never stopped; answering No
         ' discards the edits.
         Dim Cancel As Boolean = eventArgs.Cancel
-        Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
         If dirty_flag = True Then
             Dim answer As Windows.Forms.DialogResult
             answer = MessageBox.Show("Some values have been changed.  Do you want to save the changes before exiting?", "StateCU", System.Windows.Forms.MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question, System.Windows.Forms.MessageBoxDefaultButton.Button1)

@@ -145,7 +145,6 @@ Friend Class initfm
     End Sub
     Private Sub initfm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Dim installation_drive_letter As String
-        Dim temppath As String
 
         'Determine the default drive letter for the installation
         'The installation location is based on where statecui.exe resides.
@@ -204,8 +203,7 @@ Friend Class initfm
         ProgressBar1.Maximum = 900
 
 
-        temppath = My.Application.Info.DirectoryPath
-        datapath = temppath
+        datapath = My.Application.Info.DirectoryPath
 
 
         mnuAboutMap.Visible = False
@@ -592,7 +590,6 @@ Friend Class initfm
     End Sub
 
     Public Sub mnuRunSimulation_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuRunSimulation.Click
-        Dim installation_path As String
         Dim frm As System.Windows.Forms.Form
         Dim modelCommand As String
         ' For ioption 2 the model does not ask for crop distribution data.
@@ -624,8 +621,7 @@ Friend Class initfm
         ' The model runs in the scenario's data folder, so its relative output names resolve
         ' there. The command is "<install folder>\statecu.exe <scenario>".
         My.Computer.FileSystem.CurrentDirectory = datapath
-        installation_path = My.Application.Info.DirectoryPath
-        modelCommand = installation_path + "\statecu.exe " + scenario
+        modelCommand = My.Application.Info.DirectoryPath + "\statecu.exe " + scenario
 
         ' This must be set before Shell. Waiting on Shell blocks this thread until the model
         ' exits, and the repaint after it checks the log.
@@ -656,7 +652,6 @@ Friend Class initfm
 
     Private Sub EditExistingScenarioFileToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditExistingScenarioFileToolStripMenuItem.Click
         'Pick the file, read it into the form for viewing
-        Dim Results As Boolean
 
         CommonDialog1Open.Filter = "Response (*.rcu)|*.rcu|All Files (*.*)|*.*"
         CommonDialog1Open.FilterIndex = 1
@@ -668,9 +663,8 @@ Friend Class initfm
 
             'Load the information into the source dataset
             InitializeScenarioFileNames()
-            Results = LoadRCUFileIntoSourceDataset(CommonDialog1Open.FileName)
             ' A failed load shows an error and does not open the editor.
-            If CBool(Results) = True Then
+            If LoadRCUFileIntoSourceDataset(CommonDialog1Open.FileName) Then
                 InitializeScenarioFileNames()
                 scenfull = CommonDialog1Open.FileName
                 frmRCU2.ShowDialog()
