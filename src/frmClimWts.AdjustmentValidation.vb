@@ -18,7 +18,6 @@ Partial Friend Class frmClimWts
 		' When the gate is off, the handler returns without parsing, so nothing is shown and focus
 		' is not moved.
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim wt As Single
 			' Single.TryParse reads the text in the current culture and allows surrounding spaces
@@ -51,7 +50,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtpptwt5_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtPptWt5.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim wt As Single
 			If Single.TryParse(txtPptWt5.Text, fVal) Then
@@ -80,7 +78,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtorotmpadj1_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroTmpAdj1.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroTmpAdj1.Text, fVal) Then
@@ -107,7 +104,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtorotmpadj2_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroTmpAdj2.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroTmpAdj2.Text, fVal) Then
@@ -132,7 +128,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtorotmpadj3_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroTmpAdj3.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroTmpAdj3.Text, fVal) Then
@@ -157,7 +152,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtorotmpadj4_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroTmpAdj4.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroTmpAdj4.Text, fVal) Then
@@ -182,7 +176,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtorotmpadj5_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroTmpAdj5.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroTmpAdj5.Text, fVal) Then
@@ -208,7 +201,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtoropptadj1_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroPptAdj1.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroPptAdj1.Text, fVal) Then
@@ -234,7 +226,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtoropptadj2_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroPptAdj2.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroPptAdj2.Text, fVal) Then
@@ -259,7 +250,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtoropptadj3_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroPptAdj3.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroPptAdj3.Text, fVal) Then
@@ -284,7 +274,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtoropptadj4_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroPptAdj4.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroPptAdj4.Text, fVal) Then
@@ -309,7 +298,6 @@ Partial Friend Class frmClimWts
 	''' </summary>
 	Private Sub txtoropptadj5_Validating(ByVal sender As Object, ByVal eventArgs As CancelEventArgs) Handles txtOroPptAdj5.Validating
 		If ok_to_validate Then
-			'VTD355: ADDED FLOAT.TRYPARSE LOGIC
 			Dim fVal As Single
 			Dim adj As Single
 			If Single.TryParse(txtOroPptAdj5.Text, fVal) Then
