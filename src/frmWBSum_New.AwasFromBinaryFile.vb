@@ -22,7 +22,6 @@ Partial Friend Class frmWBSum_New
 
         '  Output the data to the import files for review in Excel
         Dim iStr As Integer, iTS As Integer, iStrVar As Integer, iTSVar As Integer, ResponseType As Short
-        Dim _iStrVarLoop_ As Integer, _iTSVarLoop_ As Integer
         Dim specificStringItem As String
         Dim teststring As New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(1), MyFreeFile As Short
         Dim iMode As Short, iAccess As Short, iShare As Short, iRecLen As Short
@@ -71,9 +70,8 @@ Partial Friend Class frmWBSum_New
         '  Read (and populate arrays with) header information
         '  Get STR info
         Dim m As Integer
-        _iStrVarLoop_ = NumStrVar
         ' The Str arrays are not resized here. They must already hold at least NumStrVar entries.
-        For iStrVar = 1 To _iStrVarLoop_
+        For iStrVar = 1 To NumStrVar
             ' Each structure variable record is a 1-byte type, a 4-byte length, a 24-byte name, a
             ' 4-byte report flag and a 60-byte report header.
             StrVarType(iStrVar) = ""
@@ -103,10 +101,9 @@ Partial Friend Class frmWBSum_New
 
         '  Get TS info
         FieldListCount = 0
-        _iTSVarLoop_ = NumTSVar
         ' Each time-series variable record has the same layout as a structure variable record,
         ' except it ends with 10 bytes of units instead of the 60-byte header.
-        For iTSVar = 1 To _iTSVarLoop_
+        For iTSVar = 1 To NumTSVar
             TSVarType(iTSVar) = ""
             For m = 1 To ciTSVarTypeLength
                 FileGet(MyFreeFile, byteValue)
@@ -140,16 +137,14 @@ Partial Friend Class frmWBSum_New
         Next iTSVar
         '  Get STR Data
         ReDim varStructureData(NumStr, NumStrVar)
-        Dim k As Integer, _iStrLoop_ As Integer
+        Dim k As Integer
         StructureListComboBox.Items.Clear()
         ' "All Structures" takes item 0, so list item n is structure n in read order.
         StructureListComboBox.Items.Add("" & strAllStructures & "")
 
-        _iStrLoop_ = NumStr
-        For iStr = 1 To _iStrLoop_
+        For iStr = 1 To NumStr
             ReadDataFileHeaderRecordProgressBar.Value = ReadDataFileHeaderRecordProgressBar.Value + 1
-            _iStrVarLoop_ = NumStrVar
-            For iStrVar = 1 To _iStrVarLoop_
+            For iStrVar = 1 To NumStrVar
                 Select Case StrVarType(iStrVar)
                     Case "I"
                         Try
@@ -182,8 +177,7 @@ Partial Friend Class frmWBSum_New
                         '  Variable is a string, read one byte/character at a time and convert it to
                         '  a character, accumulating the string
                         specificStringItem = ""
-                        _iTSVarLoop_ = StrVarLen(iStrVar)
-                        For k = 1 To _iTSVarLoop_
+                        For k = 1 To StrVarLen(iStrVar)
                             Try
                                 FileGet(MyFreeFile, byteValue)
                             Catch ex As Exception
@@ -212,14 +206,10 @@ Partial Friend Class frmWBSum_New
         '  Get TS Data
         ReDim varTSData(NumStr, NumTS, NumTSVar)
         ReDim iStrIndexPointer(NumStr)
-        Dim _iTSLoop_ As Integer
-        _iStrLoop_ = NumStr
-        For iStr = 1 To _iStrLoop_
+        For iStr = 1 To NumStr
             ReadDataFileHeaderRecordProgressBar.Value = ReadDataFileHeaderRecordProgressBar.Value + 1
-            _iTSLoop_ = NumTS
-            For iTS = 1 To _iTSLoop_
-                _iTSVarLoop_ = NumTSVar
-                For iTSVar = 1 To _iTSVarLoop_
+            For iTS = 1 To NumTS
+                For iTSVar = 1 To NumTSVar
                     Select Case TSVarType(iTSVar)
                         Case "I"
                             Try
@@ -252,8 +242,7 @@ Partial Friend Class frmWBSum_New
                             '  Variable is a string, read one short character at a time and convert it to
                             '  a character, accumulating the string
                             specificStringItem = ""
-                            _iStrVarLoop_ = TSVarLen(iTSVar)
-                            For k = 1 To _iStrVarLoop_
+                            For k = 1 To TSVarLen(iTSVar)
                                 Try
                                     FileGet(MyFreeFile, byteValue)
                                 Catch ex As Exception
