@@ -95,7 +95,7 @@ Public Class WizardChooseStructureForm
             'Adds row to "structures" in StateCU dataset
             StateCUSourceDataSet.Tables("structures").Rows.Add(structuresrow)
 
-            Dim DatagridrowHoldstring As DataGridViewRow = StructureListDataGridView.SelectedRows(0)
+            Dim selectedStructureRow As DataGridViewRow = StructureListDataGridView.SelectedRows(0)
             ' If "Use structure DivTotal" is checked, the form goes straight to crop selection.
             ' Otherwise the diversion-type dialog opens modally for this WDID, and only an OK
             ' result continues. Any other result closes this form with Cancel, and FormClosed
@@ -108,7 +108,7 @@ Public Class WizardChooseStructureForm
                 Me.Close()
             Else
                 Dim DiversionTypeSelectionFormObject = New StructureDiversionTypesSelectionForm()
-                DiversionTypeSelectionFormObject.WDID = DatagridrowHoldstring.Cells("WDID").Value
+                DiversionTypeSelectionFormObject.WDID = selectedStructureRow.Cells("WDID").Value
                 If DiversionTypeSelectionFormObject.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     WizardChooseCropForm.Show()
                     Me.DialogResult = System.Windows.Forms.DialogResult.OK

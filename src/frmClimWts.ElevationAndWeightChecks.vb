@@ -2,7 +2,7 @@ Imports VB6 = Microsoft.VisualBasic.Compatibility.VB6
 
 Partial Class frmClimWts
 	Inherits System.Windows.Forms.Form
-#Region "Windows Form Designer generated code "
+#Region "Elevation and weight checks"
 	''' <summary>
 	''' The help window opens modally, so this window waits until it is closed.
 	''' </summary>

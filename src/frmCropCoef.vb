@@ -273,7 +273,7 @@ L0:
 
     Public Sub SaveKBCfile()
         Dim j As Integer
-        Dim strting As String
+        Dim strLine As String
         Dim jj As Short
 
         ' These codes are the ones Load reads back: BC=1, BC with elevation=3, modified BC=0,
@@ -311,10 +311,10 @@ L0:
         ' Copies the leading "#" comment lines unchanged. The first line not starting with "#" is
         ' read but not written; the fixed title on the next line replaces it.
         Do
-            strting = LineInput(2)
-            If Mid(strting, 1, 1) <> "#" Then Exit Do
+            strLine = LineInput(2)
+            If Mid(strLine, 1, 1) <> "#" Then Exit Do
 
-            PrintLine(1, strting)
+            PrintLine(1, strLine)
         Loop
 
         PrintLine(1, "Crop Coefficient Curves")
@@ -379,12 +379,12 @@ L0:
             userdata2(icrop1, jj) = DataGridView1.Item(1, jj - 1).Value
         Next jj
 
-        Dim strting As String
+        Dim strLine As String
 
         Do
-            strting = LineInput(2)
-            If Mid(strting, 1, 1) <> "#" Then Exit Do
-            PrintLine(1, strting)
+            strLine = LineInput(2)
+            If Mid(strLine, 1, 1) <> "#" Then Exit Do
+            PrintLine(1, strLine)
         Loop
 
         PrintLine(1, "Crop Coefficient Curves")
