@@ -593,7 +593,7 @@ Partial Module PublicFunctions
                         '   If CSV array has passed all tests, iterate through it and store values in grid
                         Dim intTmpRowInt As Integer
                         Dim intTmpColInt As Integer
-                        Dim sngTmp As Single
+                        Dim intTmp As Integer
                         '   Loop through all rows of the CSV reader
                         If blnCSVtxtArray_OK Then
                             intTmpRowInt = intUpperLeftGridRowInt
@@ -606,7 +606,6 @@ Partial Module PublicFunctions
                                             CSVRowTextArray = CSVtxtArray(index3).Split(New Char() {CChar(",")})
                                             '   Loop through all columns of the CSV reader
                                             For index4 As Integer = 0 To CSVRowTextArray.Length - 1 ' Columns
-                                                Dim intTmp As Integer
                                                 If Integer.TryParse(CSVRowTextArray(index4), intTmp) Then ' Check for numeric
                                                     Select Case intTmp
                                                         Case minimum_value To maximum_value
