@@ -48,7 +48,6 @@ Partial Module ExcelCharting
 				MyMsgBoxTitle = "StateCUI Graph Output (Excel)"
 				MyMsgBoxResponse = MsgBox(MyMsgBoxPrompt, MyMsgBoxStyle, MyMsgBoxTitle)
 				oExcel.Quit()
-				oExcel = Nothing
 				Exit Sub
 			End If
 		Else
