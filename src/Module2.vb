@@ -203,7 +203,7 @@ ErrorHandler:
         FileClose(2)
         FileClose(1)
         My.Computer.FileSystem.DeleteFile(tfile)
-        FileOpen(1, ExistingFile, OpenMode.Output)
+        FileOpen(1, tfile, OpenMode.Output)
         PrintLine(1, "#Modified from " & ExistingFile & " by the StateCU interface.")
         PrintLine(1, "# ---------------------------")
         FileOpen(2, temporary_file, OpenMode.Input)

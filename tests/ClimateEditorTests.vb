@@ -348,6 +348,33 @@ Public Class ClimateEditorTests
     End Sub
 
     <Fact>
+    Public Sub AddedFieldSavedAsANewStructureFileRewritesTheScenarioFileInItsFolder()
+        Dim folder As String = Scenario(fields:=True)
+        Dim newStr As String = Path.Combine(folder, "basin2.str")
+        Dim elsewhere As String = Directory.CreateDirectory(Path.Combine(folder, "Elsewhere")).FullName
+        InClimateInfo(folder, Sub(climInfo)
+                                  Environment.CurrentDirectory = elsewhere
+                                  Watching(Sub(w)
+                                               w.Dialogs("") = SaveDialogAnswer(newStr)
+                                               w.Dialogs("frmScenSave") = Sub(f) f.Close()
+                                               w.Dialogs("frmCDS2") = Sub(f) f.Close()
+                                               WhileShown("frmClimWts", Sub() climInfo.AddWeightedStationButton.PerformClick(),
+                                                          Sub(f)
+                                                              Dim weights As statecui.frmClimWts = CType(f, statecui.frmClimWts)
+                                                              weights.txtID.Text = "FIELD1"
+                                                              weights.txtName.Text = "New Field"
+                                                              weights.Combo1.SelectedIndex = 1
+                                                              weights.txtTmpWt1.Text = "1.00"
+                                                              weights.txtPptWt1.Text = "1.00"
+                                                              weights.mnuSaveAs_Click(Nothing, EventArgs.Empty)
+                                                          End Sub)
+                                           End Sub)
+                              End Sub)
+        Assert.False(File.Exists(Path.Combine(elsewhere, "basin.rcu")))
+        Assert.Contains(File.ReadAllLines(Path.Combine(folder, "basin.rcu")), Function(line) line.StartsWith("Structure = ") AndAlso line.EndsWith(newStr))
+    End Sub
+
+    <Fact>
     Public Sub MoreThanFiveStationWeightsAreRefused()
         Dim folder As String = Scenario()
         Dim str As String = Path.Combine(folder, "basin.str")
