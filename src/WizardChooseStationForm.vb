@@ -21,10 +21,6 @@ Partial Public Class WizardChooseStationForm
         ' in on its own new proxy.
         StateCUWebService.HbAuthenticationHeaderValue = HbAuthenHead
 
-        ' This is set before the checks so that when Me.Close runs below, FormClosed takes the OK
-        ' branch and does not call WizardExitEarly.
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
-
         'make sure they have selected at least one station
         If Me.ClimateStationListDataGridView.SelectedRows.Count = 0 Then
             'no stations selected
@@ -198,8 +194,9 @@ Partial Public Class WizardChooseStationForm
 
                 'and we are done...hide this form and open the next step form
                 WizardChooseTimePeriodForm.Show()
-                ' The next form is shown before this one closes. DialogResult is already OK, so
-                ' closing does not end the wizard.
+                ' The next form is shown before this one closes. DialogResult is set to OK only
+                ' here, so closing does not end the wizard, while a refused step still does.
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
             End If
         End If

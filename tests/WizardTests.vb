@@ -247,4 +247,19 @@ Public Class WizardTests
         Assert.True(MainWindow().Visible)
     End Sub
 
+    <Fact>
+    Public Sub StepClosedAfterARefusedContinueEndsTheWizard()
+        Dim folder As String = StartWizard(False, "closed")
+        TickCrop("ALFALFA.TR21", 100)
+        forms.WizardChooseCropForm.OK_Button.PerformClick()
+        Using watcher As New ModalWatcher
+            SelectStations()
+            forms.WizardChooseStationForm.OK_Button.PerformClick()
+            Assert.Single(watcher.Messages)
+        End Using
+        forms.WizardChooseStationForm.Close()
+        Assert.False(Directory.Exists(folder))
+        Assert.True(forms.initfm.Visible)
+    End Sub
+
 End Class
