@@ -358,12 +358,12 @@ ErrorHandler:
 
     ''' <summary>
     ''' Old layout, up to 74 columns. Efficiencies go back to fractions with two decimals, e.g. 75
-    ''' is written as 0.75, which the reader scales back to 75. The "#" formats write a zero
-    ''' acreage, rate or mode as blanks, which Val reads back as 0.
+    ''' is written as 0.75, which the reader scales back to 75. Zeros are written as 0, so every
+    ''' record is 74 long and is read back as old.
     ''' </summary>
     Public Function blnWriteOldIPYFileRecord(ByRef strRecord As String, ByRef intYear As Short, ByRef strStructureID As String, ByRef sngCanalEfficiency As Single, ByRef sngFloodEfficiency As Single, ByRef sngSprinklerEfficiency As Single, ByRef sngSWGWTotalAcreage As Single, ByRef sngSWGWSprinklerAcreage As Single, ByRef sngMaxPumpingRate As Single, ByRef intGWMode As Short, ByRef sngTotalAcreage As Single) As Boolean
         'Creates String Value for Appending to Data File
-        strRecord = Space(4 - Len(VB6.Format(intYear, "###0"))) & VB6.Format(intYear, "###0") & Space(1) & Trim(strStructureID) & Space(12 - Len(Trim(strStructureID))) & Space(6 - Len(VB6.Format((sngCanalEfficiency / 100.0), "0.00"))) & VB6.Format((sngCanalEfficiency / 100.0), "0.00") & Space(6 - Len(VB6.Format((sngFloodEfficiency / 100.0), "0.00"))) & VB6.Format((sngFloodEfficiency / 100.0), "0.00") & Space(6 - Len(VB6.Format((sngSprinklerEfficiency / 100.0), "0.00"))) & VB6.Format((sngSprinklerEfficiency / 100.0), "0.00") & Space(8 - Len(VB6.Format((sngSWGWTotalAcreage), "######"))) & VB6.Format((sngSWGWTotalAcreage), "######") & Space(8 - Len(VB6.Format((sngSWGWSprinklerAcreage), "######"))) & VB6.Format((sngSWGWSprinklerAcreage), "######") & Space(12 - Len(VB6.Format((sngMaxPumpingRate), "#######"))) & VB6.Format((sngMaxPumpingRate), "#######") & Space(3 - Len(VB6.Format((intGWMode), "#"))) & VB6.Format((intGWMode), "#") & Space(8 - Len(VB6.Format((sngTotalAcreage), "######"))) & VB6.Format((sngTotalAcreage), "######")
+        strRecord = Space(4 - Len(VB6.Format(intYear, "###0"))) & VB6.Format(intYear, "###0") & Space(1) & Trim(strStructureID) & Space(12 - Len(Trim(strStructureID))) & Space(6 - Len(VB6.Format((sngCanalEfficiency / 100.0), "0.00"))) & VB6.Format((sngCanalEfficiency / 100.0), "0.00") & Space(6 - Len(VB6.Format((sngFloodEfficiency / 100.0), "0.00"))) & VB6.Format((sngFloodEfficiency / 100.0), "0.00") & Space(6 - Len(VB6.Format((sngSprinklerEfficiency / 100.0), "0.00"))) & VB6.Format((sngSprinklerEfficiency / 100.0), "0.00") & Space(8 - Len(VB6.Format((sngSWGWTotalAcreage), "#####0"))) & VB6.Format((sngSWGWTotalAcreage), "#####0") & Space(8 - Len(VB6.Format((sngSWGWSprinklerAcreage), "#####0"))) & VB6.Format((sngSWGWSprinklerAcreage), "#####0") & Space(12 - Len(VB6.Format((sngMaxPumpingRate), "######0"))) & VB6.Format((sngMaxPumpingRate), "######0") & Space(3 - Len(VB6.Format((intGWMode), "0"))) & VB6.Format((intGWMode), "0") & Space(8 - Len(VB6.Format((sngTotalAcreage), "#####0"))) & VB6.Format((sngTotalAcreage), "#####0")
 
         Return True 'Function blnWriteOldIPYFileRecord
 
