@@ -424,11 +424,10 @@ Partial Module PublicFunctions
 
                             Else
 
-                                ' A rejected row is dropped and its number taken back. RecordIndex
-                                ' therefore runs 1..n over accepted crops only, and the final
-                                ' count equals the rows added.
+                                ' A rejected row is never added, and its number is taken back.
+                                ' RecordIndex therefore runs 1..n over accepted crops only, and
+                                ' the final count equals the rows added.
                                 iLineCount = iLineCount - 1
-                                dr.Delete()
 
                             End If
 
