@@ -111,6 +111,15 @@ Public Class ClimateEditorTests
                End Sub
     End Function
 
+    ''' <summary>Fills the weighting form of Add a Field Location: FIELD1, weighted on STATION1 alone.</summary>
+    Private Shared Sub FillNewField(ByVal weights As statecui.frmClimWts)
+        weights.txtID.Text = "FIELD1"
+        weights.txtName.Text = "New Field"
+        weights.Combo1.SelectedIndex = 1
+        weights.txtTmpWt1.Text = "1.00"
+        weights.txtPptWt1.Text = "1.00"
+    End Sub
+
     Private Shared Function DataLine(ByVal file As String, ByVal start As String) As String
         Return System.IO.File.ReadAllLines(file).First(Function(line) line.StartsWith(start))
     End Function
@@ -330,11 +339,7 @@ Public Class ClimateEditorTests
                                                               Dim weights As statecui.frmClimWts = CType(f, statecui.frmClimWts)
                                                               Assert.Equal("", weights.txtID.Text)
                                                               Assert.Equal("40.00", weights.txtLat.Text)
-                                                              weights.txtID.Text = "FIELD1"
-                                                              weights.txtName.Text = "New Field"
-                                                              weights.Combo1.SelectedIndex = 1
-                                                              weights.txtTmpWt1.Text = "1.00"
-                                                              weights.txtPptWt1.Text = "1.00"
+                                                              FillNewField(weights)
                                                               weights.mnuSave_Click(Nothing, EventArgs.Empty)
                                                           End Sub)
                                            End Sub)
@@ -360,13 +365,8 @@ Public Class ClimateEditorTests
                                                w.Dialogs("frmCDS2") = Sub(f) f.Close()
                                                WhileShown("frmClimWts", Sub() climInfo.AddWeightedStationButton.PerformClick(),
                                                           Sub(f)
-                                                              Dim weights As statecui.frmClimWts = CType(f, statecui.frmClimWts)
-                                                              weights.txtID.Text = "FIELD1"
-                                                              weights.txtName.Text = "New Field"
-                                                              weights.Combo1.SelectedIndex = 1
-                                                              weights.txtTmpWt1.Text = "1.00"
-                                                              weights.txtPptWt1.Text = "1.00"
-                                                              weights.mnuSaveAs_Click(Nothing, EventArgs.Empty)
+                                                              FillNewField(CType(f, statecui.frmClimWts))
+                                                              CType(f, statecui.frmClimWts).mnuSaveAs_Click(Nothing, EventArgs.Empty)
                                                           End Sub)
                                            End Sub)
                               End Sub)
